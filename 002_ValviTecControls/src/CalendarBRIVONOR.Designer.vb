@@ -62,7 +62,7 @@ Partial Class CalendarBRIVONOR
         Me.MonthYear1.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.MonthYear1.Dock = System.Windows.Forms.DockStyle.Right
         Me.MonthYear1.Location = New System.Drawing.Point(139, 0)
-        Me.MonthYear1.Value = "Nov-2011"
+        Me.MonthYear1.Date = "Nov-2011"
         Me.MonthYear1.Name = "MonthYear1"
         Me.MonthYear1.Size = New System.Drawing.Size(163, 20)
         Me.MonthYear1.TabIndex = 5

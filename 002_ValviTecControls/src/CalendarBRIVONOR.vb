@@ -53,13 +53,13 @@ Public Class CalendarBRIVONOR
         Get
             ' The value is parsed as a date such as "1-Nov-2011". The month abbreviation must be
             ' one the current culture recognizes.
-            Return CDate("1-" & MonthYear1.Value).Month
+            Return CDate("1-" & MonthYear1.Date).Month
         End Get
     End Property
 
     Public ReadOnly Property Year() As Integer
         Get
-            Return CDate("1-" & MonthYear1.Value).Year
+            Return CDate("1-" & MonthYear1.Date).Year
         End Get
     End Property
 
@@ -438,7 +438,7 @@ Public Class CalendarBRIVONOR
         ' dayBCol is empty until the constructor has added all 42 boxes, so the rebuild is skipped
         ' until then.
         If INITLOAD = True Then Exit Sub
-        Dim [cdate] As Date = CDate("01-" & MonthYear1.Value)
+        Dim [cdate] As Date = CDate("01-" & MonthYear1.Date)
         ' CurrentSelected is a cell index in the old layout, so it is cleared before StartDay and
         ' the day numbers change.
         dayBCol(CurrentSelected).Selected = False
@@ -458,7 +458,7 @@ Public Class CalendarBRIVONOR
             NextMdays = DateTime.DaysInMonth([cdate].Year, [cdate].Month + 1)
         End If
 
-        [cdate] = CDate(1 & "-" & MonthYear1.Value)
+        [cdate] = CDate(1 & "-" & MonthYear1.Date)
 
         Dim st As Int32
         ' Sunday maps to 7, not 0, so a month starting on Sunday begins in the second row. Row one
@@ -516,7 +516,7 @@ Public Class CalendarBRIVONOR
         ' current-month cells.
         SetWeekendsoff()
 
-        RaiseEvent MonthChanged(CDate("01-" & MonthYear1.Value))
+        RaiseEvent MonthChanged(CDate("01-" & MonthYear1.Date))
     End Sub
 
     Private Function GettheRightDayBox(ByVal dayno As Integer) As Daybox
@@ -550,8 +550,8 @@ Public Class CalendarBRIVONOR
         If e.KeyCode = Keys.Right Then
             If sender.Day = CurMdays Then
                 sender.Selected = False
-                Me.MonthYear1.Value = Format(CDate(Format("01-" & Me.MonthYear1.Value, "")).AddMonths(1), "MMM-yyyy")
-                ' This relies on the MonthYear1.Value assignment having rebuilt the grid, so
+                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(1), "MMM-yyyy")
+                ' This relies on the MonthYear1.Date assignment having rebuilt the grid, so
                 ' StartDay already refers to the new month. The same holds after every month
                 ' change in this handler.
                 dayBCol(StartDay).Selected = True
@@ -567,7 +567,7 @@ Public Class CalendarBRIVONOR
         ElseIf e.KeyCode = Keys.Left Then
             If sender.Day = 1 Then
                 sender.Selected = False
-                Me.MonthYear1.Value = Format(CDate(Format("01-" & Me.MonthYear1.Value, "")).AddMonths(-1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(-1), "MMM-yyyy")
                 dayBCol(StartDay + CurMdays - 1).Selected = True
                 CurrentSelected = StartDay + CurMdays - 1
 
@@ -585,7 +585,7 @@ Public Class CalendarBRIVONOR
                 ' after switching, so the same date stays selected.
                 If dayBCol(sender.Index - 7).DayType = Enumerators.TypeofDay.PrevMonth Then
                     Dim absday As Integer = dayBCol(sender.Index - 7).Day
-                    Me.MonthYear1.Value = Format(CDate(Format("01-" & Me.MonthYear1.Value, "")).AddMonths(-1), "MMM-yyyy")
+                    Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(-1), "MMM-yyyy")
                     dayBCol(StartDay + absday - 1).Selected = True
                     CurrentSelected = StartDay + absday - 1
 
@@ -600,7 +600,7 @@ Public Class CalendarBRIVONOR
                 curD = sender.Day
                 iX = sender.Index
                 sender.Selected = False
-                Me.MonthYear1.Value = Format(CDate(Format("01-" & Me.MonthYear1.Value, "")).AddMonths(-1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(-1), "MMM-yyyy")
                 ' Year and Month are read after the change, so they give the previous month. For
                 ' example, 3 March moves to 28 + 3 - 7 = 24 February in a non-leap year.
                 Dim mdaysInMonth As Integer = DateTime.DaysInMonth(Year, Month)
@@ -614,7 +614,7 @@ Public Class CalendarBRIVONOR
                 sender.Selected = False
                 If dayBCol(sender.Index + 7).DayType = Enumerators.TypeofDay.NextMonth Then
                     Dim absDay As Integer = dayBCol(sender.Index + 7).Day
-                    Me.MonthYear1.Value = Format(CDate(Format("01-" & Me.MonthYear1.Value, "")).AddMonths(1), "MMM-yyyy")
+                    Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(1), "MMM-yyyy")
                     dayBCol(StartDay + absDay - 1).Selected = True
                     CurrentSelected = StartDay + absDay - 1
                 Else
@@ -628,7 +628,7 @@ Public Class CalendarBRIVONOR
                 ' next month.
                 iE = CurMdays
                 sender.Selected = False
-                Me.MonthYear1.Value = Format(CDate(Format("01-" & Me.MonthYear1.Value, "")).AddMonths(+1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(+1), "MMM-yyyy")
                 nextD = 7 - (iE - nextD)
                 dayBCol(StartDay + nextD - 1).Selected = True
                 CurrentSelected = StartDay + nextD - 1
@@ -643,18 +643,18 @@ Public Class CalendarBRIVONOR
             For cnt As Integer = StartDay To CurMdays + StartDay - 1 Step 1
                 If dayBCol(cnt).Selected = True Then
 
-                    Return CDate(dayBCol(cnt).Day & "-" & MonthYear1.Value)
+                    Return CDate(dayBCol(cnt).Day & "-" & MonthYear1.Date)
                 End If
             Next
 
             ' If no current-month day is selected, the 1st of the displayed month is returned.
-            Return CDate("1-" & MonthYear1.Value)
+            Return CDate("1-" & MonthYear1.Date)
         End Get
         Set(ByVal value As Date)
             ' The month is reassigned only when it differs. Within the same month the grid and its
             ' items stay as they are.
-            If MonthYear1.Value <> Format(value, "MMM-yyyy") Then
-                MonthYear1.Value = Format(value, "MMM-yyyy")
+            If MonthYear1.Date <> Format(value, "MMM-yyyy") Then
+                MonthYear1.Date = Format(value, "MMM-yyyy")
             End If
             ' Day N of the displayed month is always cell StartDay + N - 1.
             dayBCol(CurrentSelected).Selected = False
@@ -705,14 +705,14 @@ Public Class CalendarBRIVONOR
         dayBCol(CurrentSelected).Selected = False
         If dtype = Enumerators.TypeofDay.PrevMonth Then
 
-            Me.MonthYear1.Value = Format(CDate("01-" & MonthYear1.Value).AddMonths(-1), "MMM-yyyy")
+            Me.MonthYear1.Date = Format(CDate("01-" & MonthYear1.Date).AddMonths(-1), "MMM-yyyy")
             dayBCol(StartDay + dayno - 1).Selected = True
             CurrentSelected = StartDay + dayno - 1
 
             RaiseEvent DateChanged()
 
         ElseIf dtype = Enumerators.TypeofDay.NextMonth Then
-            Me.MonthYear1.Value = Format(CDate("01-" & MonthYear1.Value).AddMonths(1), "MMM-yyyy")
+            Me.MonthYear1.Date = Format(CDate("01-" & MonthYear1.Date).AddMonths(1), "MMM-yyyy")
             dayBCol(StartDay + dayno - 1).Selected = True
             CurrentSelected = StartDay + dayno - 1
 

@@ -64,6 +64,11 @@ Module ComFun
     End Enum
     Public Enum ControlType
         Tasks
+        FRs
+        BugReports
+        TestCases
+        FRsNBugs
+        TasksNFRs
     End Enum
 
     Friend Function GetFileIcon(ByVal file As String)

@@ -35,18 +35,18 @@ Friend Class MeetingEdit
                     ' the two are joined and converted back to a Date before formatting.
                     dtpDate.Value = dtpDate.Value.Date & " " & tmeTime.Text
                     DT = Format(dtpDate.Value, "yyyy-MM-dd HH:mm:ss")
-                    CMD.Parameters.Add("DATETIME", DT)
+                    CMD.Parameters.AddWithValue("DATETIME", DT)
                     SQL = SQL & "DATETIME=:DATETIME,"
                     dtpEnds.Value = dtpEnds.Value.Date & " " & tmrEnds.Text
                     DT = Format(dtpEnds.Value, "yyyy-MM-dd HH:mm:ss")
-                    CMD.Parameters.Add("ENDTIME", DT)
+                    CMD.Parameters.AddWithValue("ENDTIME", DT)
                     SQL = SQL & "ENDTIME=:ENDTIME,"
                 End If
 
                 ' Each changed field appends "NAME=:NAME,". The trailing comma is always followed
                 ' by LASTUPTID and LASTUPTTIME, so the SET list stays valid even when no field
                 ' flag is set.
-                If SUMM_C = True Then CMD.Parameters.Add("SUMMARY", txtSummary.Text.Trim) : SQL = SQL & "SUMMARY=:SUMMARY,"
+                If SUMM_C = True Then CMD.Parameters.AddWithValue("SUMMARY", txtSummary.Text.Trim) : SQL = SQL & "SUMMARY=:SUMMARY,"
                 If DET_C = True Then
                     CMD.Parameters.Add("DETAILS", NpgsqlTypes.NpgsqlDbType.Bytea)
                     ' Details are stored as compressed RTF bytes; LoadMeetingID reverses this with
@@ -55,11 +55,11 @@ Friend Class MeetingEdit
                     SQL = SQL & "DETAILS=:DETAILS,"
                 End If
                 If LOC_C = True Then
-                    CMD.Parameters.Add("LOCATION", txtLocation.Text.Trim)
+                    CMD.Parameters.AddWithValue("LOCATION", txtLocation.Text.Trim)
                     SQL = SQL & "LOCATION=:LOCATION,"
                 End If
                 If STAT_C = True Then
-                    CMD.Parameters.Add("STATUS", cboStatus.Text.Trim)
+                    CMD.Parameters.AddWithValue("STATUS", cboStatus.Text.Trim)
                     SQL = SQL & "STATUS=:STATUS,"
                 End If
                 If ACT_C = True Then
@@ -77,12 +77,12 @@ Friend Class MeetingEdit
                     ' removed. For example, A and B give "A,B", and an empty list gives "".
                     ' LoadUsers splits on the same comma.
                     If Users.Length > 0 Then Users = Users.Substring(0, Users.Length - 1)
-                    CMD.Parameters.Add("PARTICIPANTS", Users)
+                    CMD.Parameters.AddWithValue("PARTICIPANTS", Users)
                     SQL = SQL & "PARTICIPANTS=:PARTICIPANTS,"
                 End If
-                CMD.Parameters.Add("LASTUPTID", WHOLOGGEDIN)
+                CMD.Parameters.AddWithValue("LASTUPTID", WHOLOGGEDIN)
                 SQL = SQL & "LASTUPTID=:LASTUPTID,"
-                CMD.Parameters.Add("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
+                CMD.Parameters.AddWithValue("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
                 SQL = SQL & "LASTUPTTIME=:LASTUPTTIME WHERE MEETINGID=" & CurrentMTID
             Else
 
@@ -94,27 +94,27 @@ Friend Class MeetingEdit
                 With CMD.Parameters
                     dtpDate.Value = dtpDate.Value.Date & " " & tmeTime.Text
                     DT = Format(dtpDate.Value, "yyyy-MM-dd HH:mm:ss")
-                    .Add("DATETIME", DT)
+                    .AddWithValue("DATETIME", DT)
                     dtpEnds.Value = dtpEnds.Value.Date & " " & tmrEnds.Text
                     DT = Format(dtpEnds.Value, "yyyy-MM-dd HH:mm:ss")
-                    .Add("ENDTIME", DT)
-                    .Add("SUMMARY", txtSummary.Text.Trim)
+                    .AddWithValue("ENDTIME", DT)
+                    .AddWithValue("SUMMARY", txtSummary.Text.Trim)
                     .Add("DETAILS", NpgsqlTypes.NpgsqlDbType.Bytea)
                     .Add("ACTIONS", NpgsqlTypes.NpgsqlDbType.Bytea)
                     CMD.Parameters("DETAILS").Value = CompressBytes(txtDetails.Rtf)
                     CMD.Parameters("ACTIONS").Value = CompressBytes(txtActions.Rtf)
-                    .Add("LOCATION", txtLocation.Text.Trim)
-                    .Add("LASTUPTID", WHOLOGGEDIN)
-                    .Add("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
-                    .Add("PROJECT", Selected_project)
-                    .Add("CHAIREDBY", WHOLOGGEDIN)
-                    .Add("STATUS", cboStatus.Text.Trim)
+                    .AddWithValue("LOCATION", txtLocation.Text.Trim)
+                    .AddWithValue("LASTUPTID", WHOLOGGEDIN)
+                    .AddWithValue("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
+                    .AddWithValue("PROJECT", Selected_project)
+                    .AddWithValue("CHAIREDBY", WHOLOGGEDIN)
+                    .AddWithValue("STATUS", cboStatus.Text.Trim)
                     Dim Users As String = ""
                     For i As Integer = 0 To lstAssignedUsers.Items.Count - 1
                         Users = Users + lstAssignedUsers.Items.Item(i) + ","
                     Next
                     If Users.Length > 0 Then Users = Users.Substring(0, Users.Length - 1)
-                    CMD.Parameters.Add("PARTICIPANTS", Users)
+                    CMD.Parameters.AddWithValue("PARTICIPANTS", Users)
                 End With
             End If
             CMD.CommandText = SQL
@@ -216,7 +216,7 @@ Friend Class MeetingEdit
             S(StatusMessage.Getting_user_list)
             Dim SQL As String = "SELECT USERID FROM FACTUALDATA.PROJRES WHERE PROJECTID=:PROJECTID  ORDER BY USERID"
             CMD.Parameters.Clear()
-            CMD.Parameters.Add("PROJECTID", Selected_project)
+            CMD.Parameters.AddWithValue("PROJECTID", Selected_project)
             CMD.CommandText = SQL
             CMD.Connection = CON
             RDR = CMD.ExecuteReader

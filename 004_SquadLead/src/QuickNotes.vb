@@ -19,7 +19,7 @@ Friend Class QuickNotes
             Dim sql As String = "SELECT NOTEID,SUMMARY,NOTES,CREATOR,LASTUPTID,LASTUPTTIME,ISPUBLIC FROM FACTUALDATA.QUICKNOTES WHERE NOTEID=:NOTEID"
       ' The command object is shared, so parameters from earlier queries are cleared first.
       CMD.Parameters.Clear()
-      CMD.Parameters.Add("NOTEID", _tag)
+      CMD.Parameters.AddWithValue("NOTEID", _tag)
       CMD.CommandText = sql
       RDR = CMD.ExecuteReader
       If RDR.Read() Then
@@ -46,14 +46,14 @@ Friend Class QuickNotes
         S(ComFun.StatusMessage.Adding_a_quick_note)
         Dim sql As String = "INSERT INTO FACTUALDATA.QUICKNOTES(PROJECT,SUMMARY,NOTES,CREATOR,ISPUBLIC,LASTUPTID,LASTUPTTIME) VALUES(:PROJECT,:SUMMARY,:NOTES,:CREATOR,:ISPUBLIC,:LASTUPTID,:LASTUPTTIME)" '8-18-2012
         ComFun.CMD.Parameters.Clear()
-        ComFun.CMD.Parameters.Add("PROJECT", ComFun.Selected_project)
-        ComFun.CMD.Parameters.Add("SUMMARY", txtTitle.Text.Trim)
+        ComFun.CMD.Parameters.AddWithValue("PROJECT", ComFun.Selected_project)
+        ComFun.CMD.Parameters.AddWithValue("SUMMARY", txtTitle.Text.Trim)
         ComFun.CMD.Parameters.Add("NOTES", NpgsqlTypes.NpgsqlDbType.Bytea)
         ComFun.CMD.Parameters("NOTES").Value = ComFun.CompressBytes(DbRichTextbox1.Rtf)
-        ComFun.CMD.Parameters.Add("CREATOR", WHOLOGGEDIN)
-        ComFun.CMD.Parameters.Add("ISPUBLIC", chkIspublic.Checked)
-        ComFun.CMD.Parameters.Add("LASTUPTID", WHOLOGGEDIN) 'added 8-13-2012
-        ComFun.CMD.Parameters.Add("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss")) 'added 8-18-2012
+        ComFun.CMD.Parameters.AddWithValue("CREATOR", WHOLOGGEDIN)
+        ComFun.CMD.Parameters.AddWithValue("ISPUBLIC", chkIspublic.Checked)
+        ComFun.CMD.Parameters.AddWithValue("LASTUPTID", WHOLOGGEDIN) 'added 8-13-2012
+        ComFun.CMD.Parameters.AddWithValue("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss")) 'added 8-18-2012
         CMD.CommandText = sql
         CMD.Connection = ComFun.CON
         CMD.ExecuteNonQuery()
@@ -62,13 +62,13 @@ Friend Class QuickNotes
         Dim sql As String = "UPDATE  FACTUALDATA.QUICKNOTES SET SUMMARY=:SUMMARY,NOTES=:NOTES,ISPUBLIC=:ISPUBLIC,LASTUPTID=:LASTUPTID,LASTUPTTIME=:LASTUPTTIME  WHERE NOTEID=:NOTEID" 'LASTUPTTIME added 8-18-2012
         ComFun.CMD.Parameters.Clear()
         With ComFun.CMD.Parameters
-          .Add("SUMMARY", txtTitle.Text.Trim)
+          .AddWithValue("SUMMARY", txtTitle.Text.Trim)
           .Add("NOTES", NpgsqlTypes.NpgsqlDbType.Bytea)
           ComFun.CMD.Parameters("NOTES").Value = ComFun.CompressBytes(DbRichTextbox1.Rtf)
-          .Add("LASTUPTID", WHOLOGGEDIN)
-          .Add("ISPUBLIC", chkIspublic.Checked)
-          .Add("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss")) 'added 8-18-2012
-          .Add("NOTEID", _tag)
+          .AddWithValue("LASTUPTID", WHOLOGGEDIN)
+          .AddWithValue("ISPUBLIC", chkIspublic.Checked)
+          .AddWithValue("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss")) 'added 8-18-2012
+          .AddWithValue("NOTEID", _tag)
         End With
         CMD.Connection = ComFun.CON
         CMD.CommandText = sql

@@ -285,12 +285,12 @@ Friend Class SquadLeadMain
 
     Private Sub butView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butView.Click
         For Each xfrm As Form In Me.MdiChildren
-            If TypeOf xfrm Is ViewTasks Then
+            If TypeOf xfrm Is T783C Then
                 xfrm.Activate()
                 Exit Sub
             End If
         Next
-        Dim NewChild As New ViewTasks
+        Dim NewChild As New T783C
         NewChild.MdiParent = Me
         NewChild.RefreshContents(Selected_project)
         NewChild.Show()
@@ -492,7 +492,7 @@ Friend Class SquadLeadMain
 
     ''' <summary>
     ''' Applies the newly selected project. It sets UserIs, mail settings and control states,
-    ''' reloads the lists and custom labels, and refreshes an open ViewTasks window. Any database
+    ''' reloads the lists and custom labels, and refreshes an open T783C window. Any database
     ''' error goes to DE, and the steps after the failing one are skipped.
     ''' </summary>
     Private Sub ProjectChanged()
@@ -606,11 +606,11 @@ Friend Class SquadLeadMain
             CheckBasedonFeature()
 
             LoadCustomValues()
-            ' Only one ViewTasks child can exist, because butView_Click reuses an open one. That
+            ' Only one T783C child can exist, because butView_Click reuses an open one. That
             ' is why the loop stops at the first match.
             For Each xFrm As Form In Me.MdiChildren
-                If TypeOf xFrm Is ViewTasks Then
-                    CType(xFrm, ViewTasks).RefreshContents(Selected_project)
+                If TypeOf xFrm Is T783C Then
+                    CType(xFrm, T783C).RefreshContents(Selected_project)
                     Exit For
                 End If
             Next
@@ -939,7 +939,7 @@ Friend Class SquadLeadMain
         Dim newchild As New WorkDistribution
         ' The month has no leading zero. Month 3 gives text starting "3-" followed by the
         ' four-digit year.
-        newchild.MonthYear1.MonthYear = Date.Now.Month & "-" & Date.Now.Year.ToString
+        newchild.MonthYear1.Date = Date.Now.Month & "-" & Date.Now.Year.ToString
 
         newchild.MdiParent = Me
 

@@ -87,33 +87,33 @@ Friend Class TaskEntry
                         Else
                             cboStatus.SelectedIndex = 0
                         End If
-                        .Add("ASSIGNEDTO", z)
+                        .AddWithValue("ASSIGNEDTO", z)
                         Q += " ASSIGNEDTO=:ASSIGNEDTO,"
                     End If
                     If MOD_C Then
-                        .Add("MODULE", cboModules.Text.Trim)
+                        .AddWithValue("MODULE", cboModules.Text.Trim)
                         Q += " MODULE=:MODULE,"
                     End If
 
                     If WK1_C Then
-                        .Add("WKEND1", chkIncludeSat.Checked)
+                        .AddWithValue("WKEND1", chkIncludeSat.Checked)
                         Q += " WKEND1=:WKEND1,"
                     End If
                     If WK2_C Then
-                        .Add("WKEND2", chkIncludeSun.Checked)
+                        .AddWithValue("WKEND2", chkIncludeSun.Checked)
                         Q += " WKEND2=:WKEND2,"
                     End If
 
                     If TYP_C Then
-                        .Add("TASKTYPE", cboTasktype.Text.Trim)
+                        .AddWithValue("TASKTYPE", cboTasktype.Text.Trim)
                         Q += " TASKTYPE=:TASKTYPE,"
                     End If
                     If STAT_C Then
-                        .Add("TASKSTATUS", cboStatus.Text.Trim)
+                        .AddWithValue("TASKSTATUS", cboStatus.Text.Trim)
                         Q += " TASKSTATUS=:TASKSTATUS,"
                     End If
                     If SUMM_C Then
-                        .Add("SUMMARY", txtSummary.Text.Trim)
+                        .AddWithValue("SUMMARY", txtSummary.Text.Trim)
                         Q += " SUMMARY=:SUMMARY,"
                     End If
                     If DET_C Then
@@ -129,34 +129,34 @@ Friend Class TaskEntry
                         Q += " COMMENTS=:COMMENTS,"
                     End If
                     If ESD_C Then
-                        .Add("PSDATE", InDate(dtpExpectedstart.Value))
+                        .AddWithValue("PSDATE", InDate(dtpExpectedstart.Value))
                         Q += " PSDATE=:PSDATE,"
                     End If
                     If EED_C Then
-                        .Add("PEDATE", InDate(dtpExpectedend.Value))
+                        .AddWithValue("PEDATE", InDate(dtpExpectedend.Value))
                         Q += " PEDATE=:PEDATE,"
                     End If
                     If EDU_C Then
-                        .Add("PDURATION", upduExpected.Value)
+                        .AddWithValue("PDURATION", upduExpected.Value)
                         Q += " PDURATION=:PDURATION,"
                     End If
                     ' Replanned values are nested under REP_C, so they are sent only when the
                     ' Replanned box changed in this edit and ends up checked. Unchecking sends
                     ' REPLANNED alone and leaves the stored replanned dates as they were.
                     If REP_C Then
-                        .Add("REPLANNED", chkReplanned.Checked)
+                        .AddWithValue("REPLANNED", chkReplanned.Checked)
                         Q += " REPLANNED=:REPLANNED,"
                         If chkReplanned.Checked Then
                             If RSD_C Then
-                                .Add("RSDATE", InDate(dtpReplannedStart.Value))
+                                .AddWithValue("RSDATE", InDate(dtpReplannedStart.Value))
                                 Q += " RSDATE=:RSDATE,"
                             End If
                             If RED_C Then
-                                .Add("REDATE", InDate(dtpReplannedEnd.Value))
+                                .AddWithValue("REDATE", InDate(dtpReplannedEnd.Value))
                                 Q += " REDATE=:REDATE,"
                             End If
                             If RDU_C Then
-                                .Add("RDURATION", upduReplanned.Value)
+                                .AddWithValue("RDURATION", upduReplanned.Value)
                                 Q += " RDURATION=:RDURATION,"
                             End If
                         End If
@@ -164,26 +164,26 @@ Friend Class TaskEntry
                     End If
 
                     If ADU_C Then
-                        .Add("ADURATION", upduActual.Value)
+                        .AddWithValue("ADURATION", upduActual.Value)
                         Q += " ADURATION=:ADURATION,"
                     End If
                     If AED_C Then
-                        .Add("AEDATE", InDate(dtpActualend.Value))
+                        .AddWithValue("AEDATE", InDate(dtpActualend.Value))
                         Q += " AEDATE=:AEDATE,"
                     End If
                     If ASD_C Then
-                        .Add("ASDATE", InDate(dtpActualstart.Value))
+                        .AddWithValue("ASDATE", InDate(dtpActualstart.Value))
                         Q += " ASDATE=:ASDATE,"
                     End If
                     If PRG_C Then
-                        .Add("PROGRESS", cboProg.Text)
+                        .AddWithValue("PROGRESS", cboProg.Text)
                         Q += " PROGRESS=:PROGRESS,"
                     End If
                     ' The last-update pair is always appended. This closes the SET list, so every
                     ' optional fragment above can end with a comma.
-                    .Add("LASTUPTID", WHOLOGGEDIN)
+                    .AddWithValue("LASTUPTID", WHOLOGGEDIN)
                     ' Local clock time, sent as text with seconds.
-                    .Add("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
+                    .AddWithValue("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
                     ' TaskID is a UInteger, so only digits are concatenated into the query.
                     Q = Q + " LASTUPTID=:LASTUPTID,LASTUPTTIME=:LASTUPTTIME WHERE TASKID=" + CStr(TaskID)
                 End With
@@ -205,37 +205,37 @@ Friend Class TaskEntry
                     Else
                         cboStatus.SelectedIndex = 0
                     End If
-                    .Add("ASSIGNEDTO", z)
-                    .Add("PROJECT", Selected_project)
-                    .Add("MODULE", cboModules.Text.Trim)
-                    .Add("TASKTYPE", cboTasktype.Text.Trim)
-                    .Add("TASKSTATUS", cboStatus.Text.Trim)
-                    .Add("SUMMARY", txtSummary.Text.Trim)
+                    .AddWithValue("ASSIGNEDTO", z)
+                    .AddWithValue("PROJECT", Selected_project)
+                    .AddWithValue("MODULE", cboModules.Text.Trim)
+                    .AddWithValue("TASKTYPE", cboTasktype.Text.Trim)
+                    .AddWithValue("TASKSTATUS", cboStatus.Text.Trim)
+                    .AddWithValue("SUMMARY", txtSummary.Text.Trim)
                     .Add("DETAILS", NpgsqlTypes.NpgsqlDbType.Bytea)
                     .Item("DETAILS").Value = CompressBytes(txtDetails.Rtf)
                     .Add("COMMENTS", NpgsqlTypes.NpgsqlDbType.Bytea)
                     .Item("COMMENTS").Value = CompressBytes(txtComments.Rtf)
 
-                    .Add("PSDATE", InDate(dtpExpectedstart.Value))
-                    .Add("PEDATE", InDate(dtpExpectedend.Value))
-                    .Add("PDURATION", upduExpected.Value)
-                    .Add("RSDATE", InDate(dtpReplannedStart.Value))
-                    .Add("REDATE", InDate(dtpReplannedEnd.Value))
-                    .Add("RDURATION", upduReplanned.Value)
-                    .Add("REPLANNED", chkReplanned.Checked)
-                    .Add("WKEND1", chkIncludeSat.Checked)
-                    .Add("WKEND2", chkIncludeSun.Checked)
+                    .AddWithValue("PSDATE", InDate(dtpExpectedstart.Value))
+                    .AddWithValue("PEDATE", InDate(dtpExpectedend.Value))
+                    .AddWithValue("PDURATION", upduExpected.Value)
+                    .AddWithValue("RSDATE", InDate(dtpReplannedStart.Value))
+                    .AddWithValue("REDATE", InDate(dtpReplannedEnd.Value))
+                    .AddWithValue("RDURATION", upduReplanned.Value)
+                    .AddWithValue("REPLANNED", chkReplanned.Checked)
+                    .AddWithValue("WKEND1", chkIncludeSat.Checked)
+                    .AddWithValue("WKEND2", chkIncludeSun.Checked)
 
-                    .Add("ADURATION", upduActual.Value)
-                    .Add("AEDATE", InDate(dtpActualend.Value))
-                    .Add("ASDATE", InDate(dtpActualstart.Value))
-                    .Add("LASTUPTID", WHOLOGGEDIN)
-                    .Add("CREATEDBY", WHOLOGGEDIN)
-                    .Add("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
+                    .AddWithValue("ADURATION", upduActual.Value)
+                    .AddWithValue("AEDATE", InDate(dtpActualend.Value))
+                    .AddWithValue("ASDATE", InDate(dtpActualstart.Value))
+                    .AddWithValue("LASTUPTID", WHOLOGGEDIN)
+                    .AddWithValue("CREATEDBY", WHOLOGGEDIN)
+                    .AddWithValue("LASTUPTTIME", Format(Date.Now, "yyyy-MM-dd HH:mm:ss"))
                     ' The local task number is whatever GetLtID showed when the form opened or
                     ' when the refresh button was last pressed.
-                    .Add("LTID", lblLTID.Text.Trim)
-                    .Add("PROGRESS", cboProg.Text)
+                    .AddWithValue("LTID", lblLTID.Text.Trim)
+                    .AddWithValue("PROGRESS", cboProg.Text)
                 End With
 
                 Q = "INSERT INTO FACTUALDATA.TASKS(PROJECT,MODULE,ASSIGNEDTO,CREATEDBY,TASKTYPE,TASKSTATUS,SUMMARY,DETAILS,PSDATE,PEDATE,PDURATION,RSDATE,REDATE,RDURATION,ADURATION,ASDATE,AEDATE,COMMENTS,LASTUPTID,LASTUPTTIME,LTID,PROGRESS,WKEND1,WKEND2)VALUES(:PROJECT,:MODULE,:ASSIGNEDTO,:CREATEDBY,:TASKTYPE,:TASKSTATUS,:SUMMARY,:DETAILS,:PSDATE,:PEDATE,:PDURATION,:RSDATE,:REDATE,:RDURATION,:ADURATION,:ASDATE,:AEDATE,:COMMENTS,:LASTUPTID,:LASTUPTTIME,:LTID,:PROGRESS,:WKEND1,:WKEND2)"
@@ -295,7 +295,7 @@ Friend Class TaskEntry
             S(StatusMessage.Getting_modules)
             Dim Q As String = "SELECT MODULENAME FROM FACTUALDATA.MODULES WHERE PROJECT=:PROJECT   ORDER BY MODULENAME"
             CMD.Parameters.Clear()
-            CMD.Parameters.Add("PROJECT", Selected_project)
+            CMD.Parameters.AddWithValue("PROJECT", Selected_project)
             CMD.CommandText = Q
             CMD.Connection = CON
             RDR = CMD.ExecuteReader
@@ -331,7 +331,7 @@ Friend Class TaskEntry
             S(StatusMessage.Getting_resources)
             Dim Q As String = "SELECT USERID FROM FACTUALDATA.PROJRES WHERE PROJECTID=:PROJECTID  ORDER BY USERID"
             CMD.Parameters.Clear()
-            CMD.Parameters.Add("PROJECTID", Selected_project)
+            CMD.Parameters.AddWithValue("PROJECTID", Selected_project)
             CMD.CommandText = Q
             CMD.Connection = CON
             RDR = CMD.ExecuteReader
@@ -366,7 +366,7 @@ Friend Class TaskEntry
             ' Only types with ISBUG='N' are offered.
             Dim Q As String = "SELECT TYPEID FROM FACTUALDATA.TYPES WHERE PROJECT=:PROJECT AND ISBUG='N' ORDER BY TYPEID"
             CMD.Parameters.Clear()
-            CMD.Parameters.Add("PROJECT", Selected_project)
+            CMD.Parameters.AddWithValue("PROJECT", Selected_project)
             CMD.CommandText = Q
             CMD.Connection = CON
             RDR = CMD.ExecuteReader
@@ -480,7 +480,7 @@ Friend Class TaskEntry
             Dim Q As String = "SELECT MAX(LTID) FROM FACTUALDATA.TASKS WHERE PROJECT=:PROJECT"
 
             CMD.Parameters.Clear()
-            CMD.Parameters.Add("PROJECT", Selected_project)
+            CMD.Parameters.AddWithValue("PROJECT", Selected_project)
             CMD.CommandText = Q
             RDR = CMD.ExecuteReader
             ' MAX gives NULL when the project has no tasks, so numbering starts at 1. Otherwise it

@@ -44,7 +44,7 @@ Partial Class WorkDistribution
         Me.MonthYear1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.MonthYear1.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.MonthYear1.Location = New System.Drawing.Point(451, 5)
-        Me.MonthYear1.MonthYear = "Jun-2008"
+        Me.MonthYear1.Date = "Jun-2008"
         Me.MonthYear1.Name = "MonthYear1"
         Me.MonthYear1.Size = New System.Drawing.Size(183, 20)
         Me.MonthYear1.TabIndex = 0

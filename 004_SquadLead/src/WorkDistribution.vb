@@ -39,7 +39,7 @@ Friend Class WorkDistribution
         RDR.Dispose()
 
         AC = New ValviTec.Controls.AllocationSheet(strResources)
-        AC.MonthYear = MonthYear1.MonthYear
+        AC.MonthYear = MonthYear1.Date
         AC.Dock = DockStyle.Fill
         Panel2.Controls.Add(AC)
 
@@ -142,7 +142,7 @@ Friend Class WorkDistribution
 
     Private Sub MonthYear1_MonthChanged() Handles MonthYear1.MonthChanged, MonthYear1.YearChanged
         If AC Is Nothing Then Exit Sub
-        AC.MonthYear = MonthYear1.MonthYear
+        AC.MonthYear = MonthYear1.Date
         LoadTasks()
     End Sub
 

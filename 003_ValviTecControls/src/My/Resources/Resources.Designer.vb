@@ -98,9 +98,29 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
         '''</summary>
+        Friend ReadOnly Property left1() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("left1", resourceCulture)
+                Return CType(obj, System.Drawing.Icon)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
+        '''</summary>
         Friend ReadOnly Property minutehand1() As System.Drawing.Icon
             Get
                 Dim obj As Object = ResourceManager.GetObject("minutehand1", resourceCulture)
+                Return CType(obj, System.Drawing.Icon)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
+        '''</summary>
+        Friend ReadOnly Property right() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("right", resourceCulture)
                 Return CType(obj, System.Drawing.Icon)
             End Get
         End Property
