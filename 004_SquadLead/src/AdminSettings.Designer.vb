@@ -83,10 +83,10 @@ Partial Class AdminSettings
         '
         'tabMain
         '
-        Me.tabMain.Controls.Add(Me.tbpTypes)
-        Me.tabMain.Controls.Add(Me.tbpResources)
-        Me.tabMain.Controls.Add(Me.tbpProjects)
         Me.tabMain.Controls.Add(Me.tbpUsers)
+        Me.tabMain.Controls.Add(Me.tbpProjects)
+        Me.tabMain.Controls.Add(Me.tbpResources)
+        Me.tabMain.Controls.Add(Me.tbpTypes)
         Me.tabMain.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabMain.Location = New System.Drawing.Point(0, 0)
         Me.tabMain.Size = New System.Drawing.Size(460, 420)
@@ -95,18 +95,18 @@ Partial Class AdminSettings
         '
         'tbpUsers
         '
-        Me.tbpUsers.Controls.Add(Me.butDeleteUser)
-        Me.tbpUsers.Controls.Add(Me.butModifyUser)
-        Me.tbpUsers.Controls.Add(Me.butAddUser)
-        Me.tbpUsers.Controls.Add(Me.chkEnableMail)
-        Me.tbpUsers.Controls.Add(Me.chkEnabled)
-        Me.tbpUsers.Controls.Add(Me.txtEmail)
-        Me.tbpUsers.Controls.Add(Me.lblEmail)
-        Me.tbpUsers.Controls.Add(Me.txtUserPassword)
-        Me.tbpUsers.Controls.Add(Me.lblUserPassword)
-        Me.tbpUsers.Controls.Add(Me.txtUserID)
-        Me.tbpUsers.Controls.Add(Me.lblUserID)
         Me.tbpUsers.Controls.Add(Me.lsvUsers)
+        Me.tbpUsers.Controls.Add(Me.lblUserID)
+        Me.tbpUsers.Controls.Add(Me.txtUserID)
+        Me.tbpUsers.Controls.Add(Me.lblUserPassword)
+        Me.tbpUsers.Controls.Add(Me.txtUserPassword)
+        Me.tbpUsers.Controls.Add(Me.lblEmail)
+        Me.tbpUsers.Controls.Add(Me.txtEmail)
+        Me.tbpUsers.Controls.Add(Me.chkEnabled)
+        Me.tbpUsers.Controls.Add(Me.chkEnableMail)
+        Me.tbpUsers.Controls.Add(Me.butAddUser)
+        Me.tbpUsers.Controls.Add(Me.butModifyUser)
+        Me.tbpUsers.Controls.Add(Me.butDeleteUser)
         Me.tbpUsers.Location = New System.Drawing.Point(4, 22)
         Me.tbpUsers.Size = New System.Drawing.Size(452, 394)
         Me.tbpUsers.UseVisualStyleBackColor = True
@@ -116,16 +116,16 @@ Partial Class AdminSettings
         '
         'tbpProjects
         '
-        Me.tbpProjects.Controls.Add(Me.butDeleteProject)
-        Me.tbpProjects.Controls.Add(Me.butModifyProject)
-        Me.tbpProjects.Controls.Add(Me.butAddProject)
-        Me.tbpProjects.Controls.Add(Me.txtSMTP)
-        Me.tbpProjects.Controls.Add(Me.lblSMTP)
-        Me.tbpProjects.Controls.Add(Me.cboAdministrator)
-        Me.tbpProjects.Controls.Add(Me.lblAdministrator)
-        Me.tbpProjects.Controls.Add(Me.txtProjectID)
-        Me.tbpProjects.Controls.Add(Me.lblProjectID)
         Me.tbpProjects.Controls.Add(Me.lsvProjects)
+        Me.tbpProjects.Controls.Add(Me.lblProjectID)
+        Me.tbpProjects.Controls.Add(Me.txtProjectID)
+        Me.tbpProjects.Controls.Add(Me.lblAdministrator)
+        Me.tbpProjects.Controls.Add(Me.cboAdministrator)
+        Me.tbpProjects.Controls.Add(Me.lblSMTP)
+        Me.tbpProjects.Controls.Add(Me.txtSMTP)
+        Me.tbpProjects.Controls.Add(Me.butAddProject)
+        Me.tbpProjects.Controls.Add(Me.butModifyProject)
+        Me.tbpProjects.Controls.Add(Me.butDeleteProject)
         Me.tbpProjects.Location = New System.Drawing.Point(4, 22)
         Me.tbpProjects.Size = New System.Drawing.Size(452, 394)
         Me.tbpProjects.UseVisualStyleBackColor = True
@@ -135,15 +135,15 @@ Partial Class AdminSettings
         '
         'tbpResources
         '
-        Me.tbpResources.Controls.Add(Me.butDeleteResource)
-        Me.tbpResources.Controls.Add(Me.butAddResource)
-        Me.tbpResources.Controls.Add(Me.cboRole)
-        Me.tbpResources.Controls.Add(Me.lblRole)
-        Me.tbpResources.Controls.Add(Me.cboResUser)
-        Me.tbpResources.Controls.Add(Me.lblResUser)
-        Me.tbpResources.Controls.Add(Me.lsvResources)
-        Me.tbpResources.Controls.Add(Me.cboResProject)
         Me.tbpResources.Controls.Add(Me.lblResProject)
+        Me.tbpResources.Controls.Add(Me.cboResProject)
+        Me.tbpResources.Controls.Add(Me.lsvResources)
+        Me.tbpResources.Controls.Add(Me.lblResUser)
+        Me.tbpResources.Controls.Add(Me.cboResUser)
+        Me.tbpResources.Controls.Add(Me.lblRole)
+        Me.tbpResources.Controls.Add(Me.cboRole)
+        Me.tbpResources.Controls.Add(Me.butAddResource)
+        Me.tbpResources.Controls.Add(Me.butDeleteResource)
         Me.tbpResources.Location = New System.Drawing.Point(4, 22)
         Me.tbpResources.Size = New System.Drawing.Size(452, 394)
         Me.tbpResources.UseVisualStyleBackColor = True
@@ -153,13 +153,13 @@ Partial Class AdminSettings
         '
         'tbpTypes
         '
-        Me.tbpTypes.Controls.Add(Me.butDeleteType)
-        Me.tbpTypes.Controls.Add(Me.butAddType)
-        Me.tbpTypes.Controls.Add(Me.txtTypeID)
-        Me.tbpTypes.Controls.Add(Me.lblTypeID)
-        Me.tbpTypes.Controls.Add(Me.lstTypes)
-        Me.tbpTypes.Controls.Add(Me.cboTypeProject)
         Me.tbpTypes.Controls.Add(Me.lblTypeProject)
+        Me.tbpTypes.Controls.Add(Me.cboTypeProject)
+        Me.tbpTypes.Controls.Add(Me.lstTypes)
+        Me.tbpTypes.Controls.Add(Me.lblTypeID)
+        Me.tbpTypes.Controls.Add(Me.txtTypeID)
+        Me.tbpTypes.Controls.Add(Me.butAddType)
+        Me.tbpTypes.Controls.Add(Me.butDeleteType)
         Me.tbpTypes.Location = New System.Drawing.Point(4, 22)
         Me.tbpTypes.Size = New System.Drawing.Size(452, 394)
         Me.tbpTypes.UseVisualStyleBackColor = True

@@ -465,6 +465,7 @@ Friend Class SquadLeadMain
                 EnableDisable()
                 Selected_project = "Admin"
                 butProjects.Enabled = False
+                ProjectChanged()
                 Return
             Else
                 butProjects.Enabled = True

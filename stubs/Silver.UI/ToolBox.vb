@@ -1,9 +1,9 @@
 ' Stand-in for the third-party Silver.UI toolbox control, which no package registry serves. It
 ' holds what SquadLead calls: the properties its designer sets, AddTab and the default indexer.
-' Each tab is a header button stacked at the top; the selected tab's Control fills the rest.
+' Each tab is a header label stacked at the top; the selected tab's Control fills the rest.
 
 Public Class ToolBoxTab
-    Friend ReadOnly Header As New Button
+    Friend ReadOnly Header As New Label
     Private _control As Control
     Private ReadOnly Owner As ToolBox
 
@@ -11,7 +11,7 @@ Public Class ToolBoxTab
         Owner = box
         Header.Text = caption
         Header.Dock = DockStyle.Top
-        Header.FlatStyle = FlatStyle.Flat
+        Header.BorderStyle = BorderStyle.FixedSingle
         Header.TextAlign = ContentAlignment.MiddleLeft
     End Sub
 
