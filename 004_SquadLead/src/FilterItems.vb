@@ -158,11 +158,13 @@ Friend Class FilterItems
                     ' Clearing the resource tree here means it is rebuilt fresh when its tab is
                     ' shown again.
                     Me.tvwResources.Nodes.Clear()
+                    RDR.Close()
+                    RDR.Dispose()
+                    ' The reselection reloads the module's tasks on the same connection, so the
+                    ' reader is closed first.
                     If Me.lsvModules.Items.ContainsKey(lastSel) Then
                         Me.lsvModules.Items.Item(lastSel).Selected = True
                     End If
-                    RDR.Close()
-                    RDR.Dispose()
                 End Using
                 S(ComFun.StatusMessage.Ready_sir)
             End If

@@ -53,9 +53,9 @@ Partial Friend Class Login
                         pwString = ENC.DecryptTripleDES(RDR.Item(1), UserKey)
                         If pwString = txtPassword.Text Then
                             ROLE = RDR.Item(2)
-                            If RDR.Item(3).ToString.ToUpper = "N" Then ENABLEDUSER = False
-                            If ENABLEDUSER = False Then RaiseError(EvtCode.User_Not_Enabled_in_Project) : Exit Sub
-                            If RDR.Item(4).ToString.ToUpper = "N" Then ENABLEMAIL = False
+                            ENABLEDUSER = RDR.Item(3).ToString.ToUpper <> "N"
+                            If ENABLEDUSER = False Then RaiseError(EvtCode.User_Not_Enabled_in_Project) : RDR.Close() : CON.Close() : Exit Sub
+                            ENABLEMAIL = RDR.Item(4).ToString.ToUpper <> "N"
                             MYEMAIL = RDR.Item(5)
                             If chkRemeberPW.Checked Then
                                 SaveuserPW()
@@ -195,6 +195,9 @@ Partial Friend Class Login
         Dim i As Integer = 0
         Dim j As Integer = 0
         cmds = txtCleanup.TextAsIs.Split(";")
+        ' Pooled connections of an earlier setup would point at the dropped database when setup
+        ' runs again in this session.
+        Npgsql.NpgsqlConnection.ClearAllPools()
         CON.ConnectionString = "SERVER=" & txtConfiguredb.Text & ";Port=5432;User Id=" & txtUser.Text & ";Password=" & txtPassword.Text & ";Database=template1;"
         CON.Open()
         pgbStatus.Visible = True
