@@ -568,6 +568,7 @@ Partial Class SquadLeadMain
         '
         'tlstpMailStatus
         '
+        Me.tlstpMailStatus.DoubleClickEnabled = True
         Me.tlstpMailStatus.Name = "tlstpMailStatus"
         Me.tlstpMailStatus.Size = New System.Drawing.Size(0, 17)
         '

@@ -662,12 +662,12 @@ Friend Class SquadLeadMain
         NewChild.Show()
     End Sub
 
-    Private Sub tlstpDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tlstpDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlstpDate.Click
         On Error Resume Next
         System.Diagnostics.Process.Start("http://www.valvitec.net")
     End Sub
 
-    Private Sub tlstpMailStatus_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tlstpMailStatus_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tlstpMailStatus.DoubleClick
         Try
             ' Cancel is offered only when the status text is exactly "Sending mail....". Whatever
             ' sets that text must use the same string.
