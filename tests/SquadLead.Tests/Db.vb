@@ -88,7 +88,7 @@ Friend Module Db
     ''' <summary>
     ''' The database with the data-access password set, and users, projects, resources and task
     ''' types entered through the SuperAdmin's windows: Apollo administered by alice, with bob as
-    ''' LEAD, carol as USER and dave as PUSR.
+    ''' LEAD, carol as USER and dave as PUSR, and its modules Core and UI entered by alice.
     ''' </summary>
     Friend Sub Prepare()
         If Prepared Then Return
@@ -111,6 +111,14 @@ Friend Module Db
         a.txtTypeID.Text = "Development"
         Click(a, "butAddType")
         a.Close()
+        LoginAs("alice", "alice-pw", "Apollo")
+        Dim m As New Modules
+        m.Show()
+        For Each name As String In {"Core", "UI"}
+            m.txtNewmodule.Text = name
+            Click(m, "butAddmodule")
+        Next
+        m.Close()
         Prepared = True
     End Sub
 

@@ -64,7 +64,7 @@ Public Class ProjectTests
                    m.txtDescription.Text = "Report screens"
                    Click(m, "butAddmodule")
                    Assert.Equal("Report screens", Db.Scalar("SELECT DESCRIPTION FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo' AND MODULENAME='Reports'"))
-                   Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo'"))
+                   Assert.Equal(3L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo'"))
                    newMain.butRefresh.PerformClick()
                    Dim tree As FilterItems = CType(Field(newMain, "tvwTasks"), FilterItems)
                    Assert.True(tree.lsvModules.Items.ContainsKey("Reports"))
@@ -73,7 +73,7 @@ Public Class ProjectTests
                    Reply(DialogResult.Yes)
                    Click(m, "butRemovemdl")
                    Assert.Equal({"Do you really want to delete the Project module"}, Messages.ToArray)
-                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo'"))
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo' AND MODULENAME='Reports'"))
                    m.Close()
                End Sub)
     End Sub

@@ -59,6 +59,15 @@ Friend Module UI
         Next
     End Sub
 
+    ''' <summary>Answers the next file dialog with this path, typed in and confirmed.</summary>
+    Friend Sub ChooseFile(ByVal path As String)
+        OnDialog(Sub(f)
+                     Dim owner As Object = f.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+                     CType(Field(owner, "fileNameComboBox"), ComboBox).Text = path
+                     CType(Field(owner, "openSaveButton"), Button).PerformClick()
+                 End Sub)
+    End Sub
+
     ''' <summary>Lets the UI thread handle its messages until the condition holds.</summary>
     Friend Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
         Dim until As Date = Date.Now.AddSeconds(seconds)
