@@ -4,7 +4,8 @@ Imports System.Drawing.Printing
 ''' Prints a DataGridView page by page inside the document's margins: the title and the column
 ''' headers on every page, then as many rows as fit, and the page number below when paging is on.
 ''' A grid wider than the page is scaled down to its width. DrawDataGridView draws one page and
-''' returns True while rows remain; after the last page it starts again from the first row.
+''' returns True while rows remain; after the last page it starts again from the first row. It is
+''' Public because the report calls it late-bound.
 ''' </summary>
 Friend Class DataGridViewPrint
     Private Const MaxColumnWidth As Single = 250
@@ -75,7 +76,7 @@ Friend Class DataGridViewPrint
         Next
     End Sub
 
-    Friend Function DrawDataGridView(ByVal g As Graphics) As Boolean
+    Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
         If CurrentRow = 0 Then Measure(g)
         Dim page As PageSettings = Document.DefaultPageSettings
         Dim area As New RectangleF(page.Bounds.Left + page.Margins.Left, page.Bounds.Top + page.Margins.Top, _

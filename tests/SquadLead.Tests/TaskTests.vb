@@ -139,6 +139,30 @@ Public Class TaskTests
     End Sub
 
     <Fact>
+    Public Sub PrintPreviewDrawsTheReportOnPages()
+        UI.Run(Sub()
+                   Db.Prepare()
+                   Db.LoginAs("alice", "alice-pw", "Apollo")
+                   Db.Scalar("INSERT INTO FACTUALDATA.TASKS(PROJECT,MODULE,CREATEDBY,TASKSTATUS,SUMMARY,LTID) SELECT 'Apollo','Core','alice','UNASSIGNED','Printed task '||g,1000+g FROM generate_series(1,400) g")
+                   newMain.ReportOnTasksToolStripMenuItem.PerformClick()
+                   Dim r As ConsolidatedReport = newMain.MdiChildren.OfType(Of ConsolidatedReport).Last
+                   Dim pages As Integer = 0
+                   Dim more As Boolean = True
+                   AddHandler r.PrintDocument1.PrintPage, Sub(s, e)
+                                                              pages += 1
+                                                              more = e.HasMorePages
+                                                          End Sub
+                   Reply(DialogResult.OK)
+                   OnDialog(Sub(f) CloseWhen(f, Function() Not more))
+                   r.butPrintPreview.PerformClick()
+                   Assert.Equal({"Select a project", "Print", ""}, Messages.ToArray)
+                   Db.Scalar("DELETE FROM FACTUALDATA.TASKS WHERE SUMMARY LIKE 'Printed task %'")
+                   Assert.True(pages >= 2, pages & " pages")
+                   Assert.False(more)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DeleteSelectedTasksAndSaveTheList()
         UI.Run(Sub()
                    Db.Prepare()

@@ -68,6 +68,20 @@ Friend Module UI
                  End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Closes a window once the condition holds, checked by a timer of its own so that windows the
+    ''' first one opens meanwhile are still answered.
+    ''' </summary>
+    Friend Sub CloseWhen(ByVal f As Form, ByVal condition As Func(Of Boolean))
+        Dim t As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If Not condition() Then Return
+                               t.Dispose()
+                               f.Close()
+                           End Sub
+        t.Start()
+    End Sub
+
     ''' <summary>Lets the UI thread handle its messages until the condition holds.</summary>
     Friend Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
         Dim until As Date = Date.Now.AddSeconds(seconds)
