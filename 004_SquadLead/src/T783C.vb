@@ -23,6 +23,8 @@ Friend Class T783C
                     lstQueries.Items.Add(RDR.Item(0))
                 End If
             End While
+            RDR.Close()
+            RDR.Dispose()
         Catch ex As Exception
             DE(ex)
         End Try

@@ -82,6 +82,19 @@ Friend Module UI
         t.Start()
     End Sub
 
+    ''' <summary>
+    ''' Runs an action from a one-shot timer of its own, for a click in a dialog that opens further
+    ''' windows of its own (a handler that clicked it itself would hold the answering timer up).
+    ''' </summary>
+    Friend Sub Later(ByVal action As Action)
+        Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               t.Dispose()
+                               action()
+                           End Sub
+        t.Start()
+    End Sub
+
     ''' <summary>Lets the UI thread handle its messages until the condition holds.</summary>
     Friend Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
         Dim until As Date = Date.Now.AddSeconds(seconds)
