@@ -154,17 +154,16 @@ Friend Class Documents
             reader.InsertCommand = New NpgsqlCommand(" INSERT INTO FACTUALDATA.PROJDOCS (project,documenttype,documentname,version,lastuptid,lastupttime,document,size) VALUES(:project, :doctype, :docname, :version , :userid , '" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "' , :Byteafield ," & fileinfo.Length & ") ", CON)
             reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":project", Selected_project))
             reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":doctype", dobt))
-            ' Only the part after the last backslash is stored. For "C:\a\b.pdf", InStrRev gives 5
-            ' and Substring(5) gives "b.pdf". With no backslash, InStrRev gives 0 and the whole
-            ' name is kept.
-            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":docname", Me.ofdDocs.FileName.Substring(InStrRev(Me.ofdDocs.FileName, "\"))))
+            ' Only the file name is stored, without its folder: "C:\a\b.pdf" or "/a/b.pdf" gives
+            ' "b.pdf".
+            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":docname", Path.GetFileName(Me.ofdDocs.FileName)))
             reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":version", newvers))
             reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":userid", WHOLOGGEDIN))
             Dim filed As NpgsqlParameter = New NpgsqlParameter(":Byteafield", DbType.Binary)
             filed.Value = CompressFileBytes(FileBytes)
             reader.InsertCommand.Parameters.Add(filed)
             reader.InsertCommand.ExecuteNonQuery()
-            Me.txtDocname.Text = Me.ofdDocs.FileName.Substring(InStrRev(Me.ofdDocs.FileName, "\"))
+            Me.txtDocname.Text = Path.GetFileName(Me.ofdDocs.FileName)
             Me.lblSizeunits.Text = fileinfo.Length
             Me.DocName = txtDocname.Text
             Me.Version = newvers

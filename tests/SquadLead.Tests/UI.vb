@@ -128,7 +128,14 @@ Friend Module UI
         End If
     End Sub
 
+    ''' <summary>Raises a control's DoubleClick as a user's double-click does.</summary>
+    Friend Sub DoubleClick(ByVal c As Control)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
+        ' A dialog object shown again reuses its window, which then counts as new.
+        Seen.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
             If Not f.Modal OrElse Not f.Visible OrElse Seen.Contains(f) Then Continue For
             Seen.Add(f)
