@@ -103,4 +103,126 @@ Public Class DocumentTests
                End Sub)
     End Sub
 
+    ''' <summary>The notes menu of the panel, opened on a node as a right-click opens it.</summary>
+    Private Shared Sub NotesMenu(ByVal node As TreeNode, ByVal item As ToolStripMenuItem)
+        Panel.tvwQuicknotes.SelectedNode = node
+        Panel.ctxNotes.Show(Panel.tvwQuicknotes, New Point(5, 5))
+        item.PerformClick()
+        Panel.ctxNotes.Close()
+    End Sub
+
+    Private Shared Sub WriteNote(ByVal title As String, ByVal isPublic As Boolean)
+        NotesMenu(Panel.tvwQuicknotes.Nodes(WHOLOGGEDIN), Panel.NewNoteToolStripMenuItem)
+        Dim n As QuickNotes = newMain.MdiChildren.OfType(Of QuickNotes).Last
+        n.txtTitle.Text = title
+        n.DbRichTextbox1.Text = "Text of " & title
+        n.chkIspublic.Checked = isPublic
+        n.butSave.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub NotesAreSeenByTheirCreatorAndPublicOnesByOthers()
+        UI.Run(Sub()
+                   Db.Prepare()
+                   Db.LoginAs("carol", "carol-pw", "Apollo")
+                   WriteNote("Private plan", False)
+                   WriteNote("Shared plan", True)
+                   Dim carolsNotes = Function() Panel.tvwQuicknotes.Nodes("carol").Nodes.Cast(Of TreeNode).ToDictionary(Function(x) x.Text, Function(x) x.ImageIndex)
+                   Assert.Equal(1, carolsNotes()("Private plan"))
+                   Assert.Equal(2, carolsNotes()("Shared plan"))
+                   Db.LoginAs("bob", "bob-pw", "Apollo")
+                   Assert.Equal({"Shared plan"}, carolsNotes().Keys.ToArray)
+                   ' Another member changes the public note; its creator sees it marked.
+                   NotesMenu(Panel.tvwQuicknotes.Nodes("carol").Nodes(0), Panel.OpenNotesToolStripMenuItem)
+                   Dim n As QuickNotes = newMain.MdiChildren.OfType(Of QuickNotes).Last
+                   Assert.Equal("Text of Shared plan", n.DbRichTextbox1.Text.Trim)
+                   n.DbRichTextbox1.Text &= " Seen by bob."
+                   n.butSave.PerformClick()
+                   Assert.False(Panel.DeleteNotesToolStripMenuItem.Enabled)
+                   Db.LoginAs("carol", "carol-pw", "Apollo")
+                   Assert.Equal(3, carolsNotes()("Shared plan"))
+                   Reply(DialogResult.Yes)
+                   NotesMenu(Panel.tvwQuicknotes.Nodes("carol").Nodes.Cast(Of TreeNode).First(Function(x) x.Text = "Private plan"), Panel.DeleteNotesToolStripMenuItem)
+                   Assert.Equal({"Shared plan"}, carolsNotes().Keys.ToArray)
+                   ' Closing a changed note asks to save it.
+                   NotesMenu(Panel.tvwQuicknotes.Nodes("carol").Nodes(0), Panel.OpenNotesToolStripMenuItem)
+                   n = newMain.MdiChildren.OfType(Of QuickNotes).Last
+                   n.DbRichTextbox1.Text = "Changed again"
+                   Messages.Clear()
+                   Reply(DialogResult.No)
+                   n.butClose.PerformClick()
+                   Assert.Equal({"Do you want to save the contents?"}, Messages.ToArray)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CustomTextIsInsertedByTheEditorsMenu()
+        UI.Run(Sub()
+                   Db.Prepare()
+                   Db.LoginAs("bob", "bob-pw", "Apollo")
+                   newMain.CustomMenuItemsToolStripMenuItem.PerformClick()
+                   Dim c As CustomText = newMain.MdiChildren.OfType(Of CustomText).Single
+                   c.txtText.Text = "Regards, Bob"
+                   Reply(DialogResult.OK)
+                   Click(c, "butAdd")
+                   Assert.Equal("Label is empty, add one", Messages.Last)
+                   c.txtLabel.Text = "Signature"
+                   c.chkIsGeneric.Checked = True
+                   Click(c, "butAdd")
+                   c.lstCustomText.SelectedItem = "Signature"
+                   Assert.Equal("Regards, Bob", c.txtText.Text.Trim)
+                   c.txtText.Text = "Kind regards, Bob"
+                   Click(c, "butModify")
+                   c.Close()
+                   ' The label is generic: another member's editor offers it and inserts its text.
+                   Db.LoginAs("carol", "carol-pw", "Apollo")
+                   Dim editor As New RichTextEdit
+                   Dim item As ToolStripItem = editor.BlockText.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Signature")
+                   item.PerformClick()
+                   Assert.Equal("Kind regards, Bob", editor.Text.Trim)
+                   Db.LoginAs("bob", "bob-pw", "Apollo")
+                   newMain.CustomMenuItemsToolStripMenuItem.PerformClick()
+                   c = newMain.MdiChildren.OfType(Of CustomText).Single
+                   c.lstCustomText.SelectedItem = "Signature"
+                   Reply(DialogResult.Yes)
+                   Click(c, "butDelete")
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.CUSTOMTEXT"))
+                   c.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>The rich text editor's own menu: style, colour, find, word wrap, full screen.</summary>
+    <Fact>
+    Public Sub RichTextEditorMenu()
+        UI.Run(Sub()
+                   Dim host As New Form
+                   Dim editor As New RichTextEdit With {.Dock = DockStyle.Fill, .ExpNeeded = True}
+                   host.Controls.Add(editor)
+                   host.Show()
+                   editor.Text = "alpha beta alpha"
+                   editor.Select(0, 5)
+                   editor.TextStyle.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "&Bold").PerformClick()
+                   Assert.True(editor.SelectionFont.Bold)
+                   editor.TextColorItem.DropDownItems(1).PerformClick()
+                   Assert.Equal(Color.Red.ToArgb, editor.SelectionColor.ToArgb)
+                   Dim wrap As Boolean = editor.WordWrap
+                   editor.WordWrapItem.PerformClick()
+                   Assert.Equal(Not wrap, editor.WordWrap)
+                   OnDialog(Sub(f)
+                                f.Controls.OfType(Of TextBox).Single.Text = "alpha"
+                                f.DialogResult = DialogResult.OK
+                            End Sub)
+                   editor.FindItem.PerformClick()
+                   Assert.Equal("alpha", editor.FNDTXT)
+                   OnDialog(Sub(f)
+                                Dim full As FullScreenEdit = CType(f, FullScreenEdit)
+                                full.DbRichTextbox1.Text = "written in full screen"
+                                Click(full, "OK_Button")
+                            End Sub)
+                   editor.OpenFullScreen.PerformClick()
+                   Assert.Equal("written in full screen", editor.Text.Trim)
+                   host.Close()
+               End Sub)
+    End Sub
+
 End Class
