@@ -63,6 +63,10 @@ Public Class Lister
     End Sub
 
     Private Sub UserControl1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        ' Day meetings fill the ring around the clock out to the edge; night ones a ring a little
+        ' inside it, so an evening meeting does not hide a morning one at the same position.
+        Drect = ClientRectangle
+        NRect = Rectangle.Inflate(ClientRectangle, -8, -8)
     End Sub
     Public Sub DrawClock()
 

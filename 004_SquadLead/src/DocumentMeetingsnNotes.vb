@@ -438,7 +438,7 @@ Class DocumentMeetingsnNotes
         Lister1.Left = CInt(Me.Width / 2 - Lister1.Width / 2)
     End Sub
 
-    Private Sub Lister1_DoubleClick(sender As Object, e As System.EventArgs) Handles Lister1.DoubleClick
+    Private Sub Lister1_DoubleClick(sender As Object, e As System.EventArgs) Handles Lister1.DblClick
         S(StatusMessage.Loading_todays_meetings)
         Dim newMeeting As New MeetingList
         newMeeting.MdiParent = newMain

@@ -1,0 +1,113 @@
+Imports Xunit
+
+''' <summary>Meetings: scheduling, the calendar, edits and deletes, today's meetings on the clock (job 22).</summary>
+Public Class MeetingTests
+
+    ''' <summary>Clicks a time button and picks the time in TimeSlider.</summary>
+    Private Shared Sub PickTime(ByVal button As Button, ByVal time As String)
+        OnDialog(Sub(f)
+                     CType(f, TimeSlider).Time = time
+                     f.DialogResult = DialogResult.OK
+                 End Sub)
+        button.PerformClick()
+    End Sub
+
+    Private Shared Function TodaysMeetings() As Integer
+        Return CType(Field(newMain.DocumentList1.Lister1, "MeetingCollection"), ICollection).Count
+    End Function
+
+    Private Shared Function CalendarOf(ByVal day As Date) As MeetingList
+        UI.DoubleClick(newMain.DocumentList1.Lister1)
+        Dim list As MeetingList = newMain.MdiChildren.OfType(Of MeetingList).Last
+        list.CalendarVL1.Value = day
+        Return list
+    End Function
+
+    <Fact>
+    Public Sub MeetingIsRefusedThenScheduledAndShownToItsParticipants()
+        UI.Run(Sub()
+                   Db.Prepare()
+                   Db.LoginAs("alice", "alice-pw", "Apollo")
+                   Dim before As Integer = TodaysMeetings()
+                   newMain.ScheduleAMeetingToolStripMenuItem.PerformClick()
+                   Dim m As MeetingEdit = newMain.MdiChildren.OfType(Of MeetingEdit).Last
+                   Assert.Equal("alice", m.txtChairedby.Text)
+                   Reply(DialogResult.OK)
+                   m.OK_Button.PerformClick()
+                   Assert.Equal("Looks like you have start and end times same", Messages.Last)
+                   PickTime(m.tmeTime, "10:00 AM")
+                   PickTime(m.tmrEnds, "09:30 AM")
+                   Reply(DialogResult.OK)
+                   m.OK_Button.PerformClick()
+                   Assert.Equal("End time cannot be before start", Messages.Last)
+                   PickTime(m.tmrEnds, "11:30 AM")
+                   Assert.Equal("1 hours,30 minutes", m.txtDuration.Text)
+                   m.txtSummary.Text = "Sprint review"
+                   m.txtLocation.Text = "Room 2"
+                   m.lstAvailableUsers.SelectedItem = "bob"
+                   m.butAdd.PerformClick()
+                   m.OK_Button.PerformClick()
+                   Dim today As String = Format(Date.Today, "yyyy-MM-dd")
+                   Assert.Equal(today & " 10:00:00|" & today & " 11:30:00|alice|bob|Room 2",
+                                Db.Scalar("SELECT TO_CHAR(DATETIME,'YYYY-MM-DD HH24:MI:SS')||'|'||TO_CHAR(ENDTIME,'YYYY-MM-DD HH24:MI:SS')||'|'||CHAIREDBY||'|'||PARTICIPANTS||'|'||LOCATION FROM FACTUALDATA.MEETINGS WHERE SUMMARY='Sprint review'"))
+                   Assert.Equal(before + 1, TodaysMeetings())
+                   ' The participant sees it on the clock and in the calendar, opened from the clock.
+                   Db.LoginAs("bob", "bob-pw", "Apollo")
+                   Assert.Equal(before + 1, TodaysMeetings())
+                   Dim list As MeetingList = CalendarOf(Date.Today)
+                   Dim items = list.CalendarVL1.DayListItems(Date.Today.Day).Cast(Of ListViewItem)
+                   Assert.Contains("10:00 AM Sprint review", items.Select(Function(i) i.Text))
+                   list.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MeetingModifiedThenDeletedFromTheCalendar()
+        UI.Run(Sub()
+                   Db.Prepare()
+                   Db.LoginAs("bob", "bob-pw", "Apollo")
+                   Dim day As Date = Date.Today.AddMonths(1)
+                   newMain.ScheduleAMeetingToolStripMenuItem.PerformClick()
+                   Dim m As MeetingEdit = newMain.MdiChildren.OfType(Of MeetingEdit).Last
+                   m.dtpDate.Value = day
+                   m.dtpEnds.Value = day
+                   PickTime(m.tmeTime, "02:00 PM")
+                   PickTime(m.tmrEnds, "03:00 PM")
+                   m.txtSummary.Text = "Planning"
+                   m.lstAvailableUsers.SelectedItem = "carol"
+                   m.butAdd.PerformClick()
+                   m.OK_Button.PerformClick()
+                   Dim id As Integer = CInt(Db.Scalar("SELECT MEETINGID FROM FACTUALDATA.MEETINGS WHERE SUMMARY='Planning'"))
+                   ' The calendar's month query: next month's meeting is not in this month.
+                   Dim list As MeetingList = CalendarOf(Date.Today)
+                   Assert.DoesNotContain(id, Enumerable.Range(1, Date.DaysInMonth(Date.Today.Year, Date.Today.Month)).SelectMany(Function(d) list.CalendarVL1.DayListItems(d).Cast(Of ListViewItem)).Select(Function(i) CInt(i.Tag)))
+                   list.CalendarVL1.Value = day
+                   Assert.Equal(id, CInt(list.CalendarVL1.DayListItems(day.Day).Cast(Of ListViewItem).Single.Tag))
+                   list.Close()
+                   ' The participant edits it: only the chair may change participants, and only
+                   ' changed fields are written. Saving needs the times picked again (the duration
+                   ' is filled only by the date and time handlers).
+                   Db.LoginAs("carol", "carol-pw", "Apollo")
+                   Dim edit As New MeetingEdit(id) With {.forModify = True}
+                   Assert.False(edit.butAdd.Enabled)
+                   Db.Scalar("UPDATE FACTUALDATA.MEETINGS SET SUMMARY='Planning (moved)' WHERE MEETINGID=@p0", id)
+                   edit.Show()
+                   edit.txtLocation.Text = "Room 5"
+                   Reply(DialogResult.OK)
+                   edit.OK_Button.PerformClick()
+                   Assert.Equal("Looks like you have start and end times same", Messages.Last)
+                   PickTime(edit.tmeTime, "02:00 PM")
+                   edit.OK_Button.PerformClick()
+                   Assert.Equal("Planning (moved)|Room 5|carol|carol", Db.Scalar("SELECT SUMMARY||'|'||LOCATION||'|'||LASTUPTID||'|'||PARTICIPANTS FROM FACTUALDATA.MEETINGS WHERE MEETINGID=@p0", id))
+                   ' Deleted from the calendar's menu after confirmation.
+                   list = CalendarOf(day)
+                   Dim lv As ListView = list.CalendarVL1.DayListItems(day.Day)(0).ListView
+                   lv.Items(0).Selected = True
+                   GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lv, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                   Reply(DialogResult.Yes)
+                   list.ctxDelete.PerformClick()
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MEETINGS WHERE MEETINGID=@p0", id))
+               End Sub)
+    End Sub
+
+End Class
