@@ -141,6 +141,8 @@ Partial Public Class AllocationSheet
     Private Sub DrawMonth()
         For i As Integer = 0 To DaysCol.Count - 1
             Me.Controls.Remove(DaysCol(i))
+            ' A cell left undisposed keeps its window, which still answers the mouse.
+            DaysCol(i).Dispose()
         Next
         DaysCol.Clear()
         ' Index 1 is disposed every time because each dispose removes that header, and the loop

@@ -77,6 +77,11 @@ Friend Module Db
         frm.chkRemeberPW.Checked = remember
         If project IsNot Nothing Then
             OnDialog(Sub(f)
+                         If Not TypeOf f Is ProjectSelector Then
+                             ' A refusal instead of the selector: the test fails on what follows.
+                             f.DialogResult = DialogResult.Cancel
+                             Return
+                         End If
                          CType(f, ProjectSelector).lstProjects.SelectedItem = project
                          Click(f, "OK_Button")
                      End Sub)

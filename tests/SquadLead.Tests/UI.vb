@@ -19,6 +19,7 @@ Friend Module UI
         If UiThread Is Nothing Then
             UiThread = New Thread(Sub()
                                       Poll = New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                                      AddHandler Application.ThreadException, Sub(o, e) Messages.Add("Unhandled: " & e.Exception.Message)
                                       For Each a As Action In Work.GetConsumingEnumerable()
                                           a()
                                       Next
