@@ -66,8 +66,7 @@ Public Class ProjectTests
                    Assert.Equal("Report screens", Db.Scalar("SELECT DESCRIPTION FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo' AND MODULENAME='Reports'"))
                    Assert.Equal(3L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MODULES WHERE PROJECT='Apollo'"))
                    newMain.butRefresh.PerformClick()
-                   Dim tree As FilterItems = CType(Field(newMain, "tvwTasks"), FilterItems)
-                   Assert.True(tree.lsvModules.Items.ContainsKey("Reports"))
+                   Assert.True(TaskTests.Tree.lsvModules.Items.ContainsKey("Reports"))
                    m.lsvModules.Items("Reports").Selected = True
                    Messages.Clear()
                    Reply(DialogResult.Yes)

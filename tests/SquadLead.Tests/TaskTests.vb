@@ -131,7 +131,7 @@ Public Class TaskTests
                    r.butSave.PerformClick()
                    Dim html As String = IO.File.ReadAllText(file)
                    Assert.Contains("<th>SUMMARY</th>", html)
-                   Assert.Contains("<td>Report&nbsp;me</td>".Replace("Report&nbsp;me", "Report me"), html)
+                   Assert.Contains("<td>Report me</td>", html)
                    Assert.Contains("<td>" & mine & "</td>", html)
                    Assert.Contains("End of Report", html)
                    Assert.DoesNotContain("Dave's own task", html)
