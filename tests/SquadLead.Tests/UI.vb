@@ -38,6 +38,10 @@ Friend Module UI
                      Catch ex As Exception
                          failure = ExceptionDispatchInfo.Capture(ex)
                      Finally
+                         ' libgdiplus is not safe to use from two threads at once: its objects left
+                         ' over are finalized here, while this thread waits, not while it draws.
+                         GC.Collect()
+                         GC.WaitForPendingFinalizers()
                          done.Set()
                      End Try
                  End Sub)
