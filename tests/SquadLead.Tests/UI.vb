@@ -66,6 +66,9 @@ Friend Module UI
 
     ''' <summary>Answers the next file dialog with this path, typed in and confirmed.</summary>
     Friend Sub ChooseFile(ByVal path As String)
+        ' Mono's file dialog opens on the desktop folder when it has no other, and reports a missing
+        ' one in a message box of its own, which this thread, busy in the click, could not answer.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         OnDialog(Sub(f)
                      Dim owner As Object = f.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
                      CType(Field(owner, "fileNameComboBox"), ComboBox).Text = path
