@@ -1,9 +1,9 @@
 Imports Npgsql
 
 ''' <summary>
-''' The database the tests share: made once per run through Login's own setup (after its cleanup
-''' when an earlier run left one), with the data-access password, users and projects entered
-''' through the SuperAdmin's windows; and logins as the program's users.
+''' The database the tests share: made once per run through Login's own setup (after its cleanup),
+''' with the data-access password, users and projects entered through the SuperAdmin's windows; and
+''' logins as the program's users.
 ''' </summary>
 Friend Module Db
     Friend ReadOnly AdminUser As String = If(Environment.GetEnvironmentVariable("PGADMIN_USER"), "postgres")
@@ -35,7 +35,7 @@ Friend Module Db
     End Function
 
     ''' <summary>
-    ''' Login's Setup Database as the PostgreSQL admin, after its Clean up when a database is there.
+    ''' Login's Setup Database as the PostgreSQL admin, after its Clean up of what an earlier run left.
     ''' </summary>
     Friend Sub SetupDatabase()
         Dim frm As Login = LogOut()
@@ -43,10 +43,8 @@ Friend Module Db
         frm.chkIsPGSQLAdmin.Checked = True
         frm.txtUser.Text = AdminUser
         frm.txtPassword.Text = AdminPassword
-        If DatabaseExists() Then
-            Reply(DialogResult.OK)
-            frm.butCleanup.PerformClick()
-        End If
+        Reply(DialogResult.OK)
+        frm.butCleanup.PerformClick()
         Reply(DialogResult.OK)
         frm.btnSetupdb.PerformClick()
         frm.Close()

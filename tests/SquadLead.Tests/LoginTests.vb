@@ -14,6 +14,17 @@ Public Class LoginTests
                    Assert.Equal({"Cleaned up successfully", "Completed successfully"}, Messages.ToArray)
                    Assert.Equal(26L, Db.Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema='factualdata'"))
                    Assert.Equal("", Db.Scalar("SELECT ""password"" FROM REFERENCE.CONNECTION WHERE CONNECTID='sluser'"))
+                   ' A setup that stops half way, here on CREATE DATABASE while another session holds
+                   ' template1, leaves roles and casts behind that Clean up removes.
+                   Using held As New Npgsql.NpgsqlConnection("Server=127.0.0.1;Port=5432;User Id=" & Db.AdminUser & ";Password=" & Db.AdminPassword & ";Database=template1;Pooling=false")
+                       held.Open()
+                       Db.SetupDatabase()
+                   End Using
+                   Assert.Contains(Messages, Function(m) m.StartsWith("Errored on") AndAlso m.Contains("CREATE DATABASE"))
+                   Assert.False(Db.DatabaseExists())
+                   Messages.Clear()
+                   Db.SetupDatabase()
+                   Assert.Equal({"Cleaned up successfully", "Completed successfully"}, Messages.ToArray)
                End Sub)
     End Sub
 
