@@ -55,10 +55,7 @@ Public Class DocumentTests
                    Dim content As Byte() = Text.Encoding.UTF8.GetBytes(String.Join(vbLf, Enumerable.Repeat("The plan of the project.", 200)))
                    File.WriteAllBytes(source, content)
                    newMain.RefreshDocs()
-                   Panel.tvwDocuments.SelectedNode = Panel.tvwDocuments.Nodes(0)
-                   Panel.ctxDocuments.Show(Panel.tvwDocuments, New Point(5, 5))
-                   Panel.tlstpAddNew.PerformClick()
-                   Panel.ctxDocuments.Close()
+                   PanelMenu(Panel.ctxDocuments, Panel.tvwDocuments.Nodes(0), Panel.tlstpAddNew)
                    Dim up As Documents = newMain.MdiChildren.OfType(Of Documents).Last
                    up.txtVersion.Text = ""
                    ChooseFile(source)
@@ -77,10 +74,7 @@ Public Class DocumentTests
                    ' The panel lists it under its type; its details window saves a copy.
                    Dim node As TreeNode = Panel.tvwDocuments.Nodes("Plans").Nodes(0)
                    Assert.Equal(name & "(4 K)", node.Text)
-                   Panel.tvwDocuments.SelectedNode = node
-                   Panel.ctxDocuments.Show(Panel.tvwDocuments, New Point(5, 5))
-                   Panel.tlstpOpenDetails.PerformClick()
-                   Panel.ctxDocuments.Close()
+                   PanelMenu(Panel.ctxDocuments, node, Panel.tlstpOpenDetails)
                    Dim details As Documents = newMain.MdiChildren.OfType(Of Documents).Last
                    Assert.Equal("1.0", details.txtVersion.Text)
                    Dim copy As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")
@@ -90,29 +84,24 @@ Public Class DocumentTests
                    details.Close()
                    ' Open for reading writes it to the temp folder for the desktop's opener.
                    Reply(DialogResult.OK)
-                   Panel.ctxDocuments.Show(Panel.tvwDocuments, New Point(5, 5))
-                   Panel.tlstpOpenRead.PerformClick()
-                   Panel.ctxDocuments.Close()
+                   PanelMenu(Panel.ctxDocuments, Panel.tvwDocuments.SelectedNode, Panel.tlstpOpenRead)
                    Assert.Equal(content, File.ReadAllBytes(Path.Combine(TEMP_DIR_PATH, name)))
-                   Panel.tvwDocuments.SelectedNode = Panel.tvwDocuments.Nodes("Plans").Nodes(0)
                    Reply(DialogResult.Yes)
-                   Panel.ctxDocuments.Show(Panel.tvwDocuments, New Point(5, 5))
-                   Panel.tlstpRemove.PerformClick()
-                   Panel.ctxDocuments.Close()
+                   PanelMenu(Panel.ctxDocuments, Panel.tvwDocuments.Nodes("Plans").Nodes(0), Panel.tlstpRemove)
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTNAME=@p0", name))
                End Sub)
     End Sub
 
-    ''' <summary>The notes menu of the panel, opened on a node as a right-click opens it.</summary>
-    Private Shared Sub NotesMenu(ByVal node As TreeNode, ByVal item As ToolStripMenuItem)
-        Panel.tvwQuicknotes.SelectedNode = node
-        Panel.ctxNotes.Show(Panel.tvwQuicknotes, New Point(5, 5))
+    ''' <summary>A menu of the panel (documents or notes), opened on a node as a right-click opens it.</summary>
+    Private Shared Sub PanelMenu(ByVal menu As ContextMenuStrip, ByVal node As TreeNode, ByVal item As ToolStripMenuItem)
+        node.TreeView.SelectedNode = node
+        menu.Show(node.TreeView, New Point(5, 5))
         item.PerformClick()
-        Panel.ctxNotes.Close()
+        menu.Close()
     End Sub
 
     Private Shared Sub WriteNote(ByVal title As String, ByVal isPublic As Boolean)
-        NotesMenu(Panel.tvwQuicknotes.Nodes(WHOLOGGEDIN), Panel.NewNoteToolStripMenuItem)
+        PanelMenu(Panel.ctxNotes, Panel.tvwQuicknotes.Nodes(WHOLOGGEDIN), Panel.NewNoteToolStripMenuItem)
         Dim n As QuickNotes = newMain.MdiChildren.OfType(Of QuickNotes).Last
         n.txtTitle.Text = title
         n.DbRichTextbox1.Text = "Text of " & title
@@ -133,7 +122,7 @@ Public Class DocumentTests
                    Db.LoginAs("bob", "bob-pw", "Apollo")
                    Assert.Equal({"Shared plan"}, carolsNotes().Keys.ToArray)
                    ' Another member changes the public note; its creator sees it marked.
-                   NotesMenu(Panel.tvwQuicknotes.Nodes("carol").Nodes(0), Panel.OpenNotesToolStripMenuItem)
+                   PanelMenu(Panel.ctxNotes, Panel.tvwQuicknotes.Nodes("carol").Nodes(0), Panel.OpenNotesToolStripMenuItem)
                    Dim n As QuickNotes = newMain.MdiChildren.OfType(Of QuickNotes).Last
                    Assert.Equal("Text of Shared plan", n.DbRichTextbox1.Text.Trim)
                    n.DbRichTextbox1.Text &= " Seen by bob."
@@ -142,10 +131,10 @@ Public Class DocumentTests
                    Db.LoginAs("carol", "carol-pw", "Apollo")
                    Assert.Equal(3, carolsNotes()("Shared plan"))
                    Reply(DialogResult.Yes)
-                   NotesMenu(Panel.tvwQuicknotes.Nodes("carol").Nodes.Cast(Of TreeNode).First(Function(x) x.Text = "Private plan"), Panel.DeleteNotesToolStripMenuItem)
+                   PanelMenu(Panel.ctxNotes, Panel.tvwQuicknotes.Nodes("carol").Nodes.Cast(Of TreeNode).First(Function(x) x.Text = "Private plan"), Panel.DeleteNotesToolStripMenuItem)
                    Assert.Equal({"Shared plan"}, carolsNotes().Keys.ToArray)
                    ' Closing a changed note asks to save it.
-                   NotesMenu(Panel.tvwQuicknotes.Nodes("carol").Nodes(0), Panel.OpenNotesToolStripMenuItem)
+                   PanelMenu(Panel.ctxNotes, Panel.tvwQuicknotes.Nodes("carol").Nodes(0), Panel.OpenNotesToolStripMenuItem)
                    n = newMain.MdiChildren.OfType(Of QuickNotes).Last
                    n.DbRichTextbox1.Text = "Changed again"
                    Messages.Clear()
