@@ -25,8 +25,13 @@ Friend Module Db
         End Using
     End Function
 
+    ''' <summary>A connection of the test's own to template1, as the PostgreSQL admin.</summary>
+    Friend Function AdminConnection() As NpgsqlConnection
+        Return New NpgsqlConnection("Server=127.0.0.1;Port=5432;User Id=" & AdminUser & ";Password=" & AdminPassword & ";Database=template1;Pooling=false")
+    End Function
+
     Friend Function DatabaseExists() As Boolean
-        Using c As New NpgsqlConnection("Server=127.0.0.1;Port=5432;User Id=" & AdminUser & ";Password=" & AdminPassword & ";Database=template1;Pooling=false")
+        Using c As NpgsqlConnection = AdminConnection()
             c.Open()
             Using q As New NpgsqlCommand("SELECT COUNT(*) FROM pg_database WHERE datname='squadlead'", c)
                 Return CLng(q.ExecuteScalar()) = 1

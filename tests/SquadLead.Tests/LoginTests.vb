@@ -16,7 +16,7 @@ Public Class LoginTests
                    Assert.Equal("", Db.Scalar("SELECT ""password"" FROM REFERENCE.CONNECTION WHERE CONNECTID='sluser'"))
                    ' A setup that stops half way, here on CREATE DATABASE while another session holds
                    ' template1, leaves roles and casts behind that Clean up removes.
-                   Using held As New Npgsql.NpgsqlConnection("Server=127.0.0.1;Port=5432;User Id=" & Db.AdminUser & ";Password=" & Db.AdminPassword & ";Database=template1;Pooling=false")
+                   Using held As Npgsql.NpgsqlConnection = Db.AdminConnection()
                        held.Open()
                        Db.SetupDatabase()
                    End Using
