@@ -404,7 +404,10 @@ Friend Class ConsolidatedReport
                 Dim MyPrintPreviewDialog As PrintPreviewDialog = New PrintPreviewDialog()
                 MyPrintPreviewDialog.Document = Me.PrintDocument1
 
+                ' Mono's preview leaves its own print controller on the document: Print gets it back.
+                Dim controller As System.Drawing.Printing.PrintController = PrintDocument1.PrintController
                 MyPrintPreviewDialog.ShowDialog()
+                PrintDocument1.PrintController = controller
             End If
         Catch ex As Exception
             DE(ex)

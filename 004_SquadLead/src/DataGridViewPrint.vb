@@ -77,11 +77,15 @@ Friend Class DataGridViewPrint
     End Sub
 
     Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
+        ' Mono's printer graphics place text at one point a unit whatever the page unit, so a printed
+        ' page is drawn in points (0.72 to a hundredth of an inch); a preview keeps the page's units.
+        Dim k As Single = 1
+        If Not Document.PrintController.IsPreview Then g.PageUnit = GraphicsUnit.Point : k = 0.72F
         If CurrentRow = 0 Then Measure(g)
         Dim page As PageSettings = Document.DefaultPageSettings
-        Dim area As New RectangleF(page.Bounds.Left + page.Margins.Left, page.Bounds.Top + page.Margins.Top, _
-                                   page.Bounds.Width - page.Margins.Left - page.Margins.Right, _
-                                   page.Bounds.Height - page.Margins.Top - page.Margins.Bottom)
+        Dim area As New RectangleF((page.Bounds.Left + page.Margins.Left) * k, (page.Bounds.Top + page.Margins.Top) * k, _
+                                   (page.Bounds.Width - page.Margins.Left - page.Margins.Right) * k, _
+                                   (page.Bounds.Height - page.Margins.Top - page.Margins.Bottom) * k)
         Dim total As Single = 0
         For Each w As Single In ColumnWidths
             total += w

@@ -138,8 +138,23 @@ Public Class TaskTests
                End Sub)
     End Sub
 
+    ''' <summary>The text of the first PDF that the PDF printer (cups-pdf, into ~/PDF) writes from now on.</summary>
+    Private Shared Function PrintedText(ByVal since As Date) As String
+        Dim folder As New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim text As String = Nothing
+        WaitFor(Function()
+                    Dim pdf As FileInfo = If(folder.Exists, folder.GetFiles("*.pdf").FirstOrDefault(Function(f) f.LastWriteTime >= since), Nothing)
+                    If pdf Is Nothing Then Return False
+                    Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    text = p.StandardOutput.ReadToEnd()
+                    p.WaitForExit()
+                    Return p.ExitCode = 0
+                End Function, 40)
+        Return text
+    End Function
+
     <Fact>
-    Public Sub PrintPreviewDrawsTheReportOnPages()
+    Public Sub PrintPreviewDrawsTheReportOnPagesThenPrintPrintsIt()
         UI.Run(Sub()
                    Db.Prepare()
                    Db.LoginAs("alice", "alice-pw", "Apollo")
@@ -156,9 +171,16 @@ Public Class TaskTests
                    OnDialog(Sub(f) CloseWhen(f, Function() Not more))
                    r.butPrintPreview.PerformClick()
                    Assert.Equal({"Select a project", "Print", ""}, Messages.ToArray)
+                   ' Print after the preview sends a job whose pages hold the headers and cell texts.
+                   Dim since As Date = Date.Now.AddSeconds(-1)
+                   Reply(DialogResult.OK)
+                   r.butPrint.PerformClick()
                    Db.Scalar("DELETE FROM FACTUALDATA.TASKS WHERE SUMMARY LIKE 'Printed task %'")
                    Assert.True(pages >= 2, pages & " pages")
                    Assert.False(more)
+                   Dim printed As String = PrintedText(since)
+                   Assert.Contains("SUMMARY", printed)
+                   Assert.Contains("Printed task 400", printed)
                End Sub)
     End Sub
 
