@@ -9,8 +9,8 @@ Friend Class MeetingEdit
         Try
             Dim SQL As String = ""
             Dim DT As String
-            ' Only the date and time handlers fill txtDuration, so it stays empty until one of
-            ' them has run.
+            ' LoadMeetingID and the date and time handlers fill txtDuration, so it is empty only
+            ' for a new meeting whose times were never picked.
             If String.IsNullOrEmpty(txtDuration.Text) = True Then
                 MsgBox("Looks like you have start and end times same", MsgBoxStyle.Exclamation)
                 Exit Sub
@@ -180,6 +180,9 @@ Friend Class MeetingEdit
                 ' default passed to TimeSlider.
                 tmeTime.Text = Format(dtpDate.Value, "hh:mm tt")
                 tmrEnds.Text = Format(dtpEnds.Value, "hh:mm tt")
+                ' The duration in the time handlers' text, which they skip while INITLOAD is True.
+                Dim elapsed As Integer = DateDiff(DateInterval.Minute, dtpDate.Value, dtpEnds.Value)
+                txtDuration.Text = Int(elapsed / 60) & " hours" & If(elapsed Mod 60 = 0, "", "," & (elapsed Mod 60) & " minutes")
                 txtChairedby.Text = RDR(2).ToString.Trim
                 txtSummary.Text = RDR(4).ToString.Trim
                 txtLocation.Text = RDR(5).ToString.Trim

@@ -84,19 +84,14 @@ Public Class MeetingTests
                    list.CalendarVL1.Value = day
                    Assert.Equal(id, CInt(list.CalendarVL1.DayListItems(day.Day).Cast(Of ListViewItem).Single.Tag))
                    list.Close()
-                   ' The participant edits it: only the chair may change participants, and only
-                   ' changed fields are written. Saving needs the times picked again (the duration
-                   ' is filled only by the date and time handlers).
+                   ' The participant changes only its location: only the chair may change
+                   ' participants, only changed fields are written, and no time is picked again.
                    Db.LoginAs("carol", "carol-pw", "Apollo")
                    Dim edit As New MeetingEdit(id) With {.forModify = True}
                    Assert.False(edit.butAdd.Enabled)
                    Db.Scalar("UPDATE FACTUALDATA.MEETINGS SET SUMMARY='Planning (moved)' WHERE MEETINGID=@p0", id)
                    edit.Show()
                    edit.txtLocation.Text = "Room 5"
-                   Reply(DialogResult.OK)
-                   edit.OK_Button.PerformClick()
-                   Assert.Equal("Looks like you have start and end times same", Messages.Last)
-                   PickTime(edit.tmeTime, "02:00 PM")
                    edit.OK_Button.PerformClick()
                    Assert.Equal("Planning (moved)|Room 5|carol|carol", Db.Scalar("SELECT SUMMARY||'|'||LOCATION||'|'||LASTUPTID||'|'||PARTICIPANTS FROM FACTUALDATA.MEETINGS WHERE MEETINGID=@p0", id))
                    ' Deleted from the calendar's menu after confirmation.

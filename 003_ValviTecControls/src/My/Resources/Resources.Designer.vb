@@ -48,16 +48,6 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
         '''</summary>
-        Friend ReadOnly Property backclock2() As System.Drawing.Icon
-            Get
-                Dim obj As Object = ResourceManager.GetObject("backclock2", resourceCulture)
-                Return CType(obj, System.Drawing.Icon)
-            End Get
-        End Property
-
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
-        '''</summary>
         Friend ReadOnly Property center1() As System.Drawing.Icon
             Get
                 Dim obj As Object = ResourceManager.GetObject("center1", resourceCulture)
