@@ -179,7 +179,7 @@ Class Daybox
         deltaH = (BigHt - Me.Size.Height) / breakupValW
     End Sub
     Private Sub lstItems_Mouseenter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstItems.MouseEnter
-        If DayPOP Then AlterSize(True)
+        If DayPOP AndAlso Me.Size = MySize Then AlterSize(True)
     End Sub
 
     Private Sub AlterSize(ByVal big As Boolean)
@@ -226,7 +226,9 @@ Class Daybox
     End Sub
 
     Private Sub lstItems_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstItems.MouseLeave
-        If DayPOP Then AlterSize(False)
+        ' Mono raises MouseLeave and MouseEnter as the list is resized under a still pointer, so the
+        ' cell shrinks only once the pointer is off the list, and grows only from its own size.
+        If DayPOP AndAlso Not lstItems.ClientRectangle.Contains(lstItems.PointToClient(Cursor.Position)) Then AlterSize(False)
     End Sub
 
     Public Sub lstItems_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstItems.Click

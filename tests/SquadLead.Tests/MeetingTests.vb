@@ -105,4 +105,23 @@ Public Class MeetingTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub CalendarDayPopsUpUnderThePointerAndShrinksWhenItLeaves()
+        UI.Run(Sub()
+                   Db.Prepare()
+                   Db.LoginAs("bob", "bob-pw", "Apollo")
+                   Global.SquadLead.My.MySettings.Default.CalPop = True
+                   Dim list As MeetingList = CalendarOf(Date.Today)
+                   Dim day As Control = CType(CType(Field(list.CalendarVL1, "dayBCol"), IList)(10), Control)
+                   Dim items As Control = CType(Field(day, "lstItems"), Control)
+                   Dim small As Size = day.Size
+                   ' Mono raises leave and enter events while the cell grows under the still pointer.
+                   Cursor.Position = items.PointToScreen(New Point(items.Width \ 2, items.Height \ 2))
+                   WaitFor(Function() day.Width > small.Width)
+                   Cursor.Position = New Point(0, 0)
+                   WaitFor(Function() day.Size = small)
+                   list.Close()
+               End Sub)
+    End Sub
+
 End Class
