@@ -78,7 +78,7 @@ Friend Class DataGridViewPrint
 
     Public Function DrawDataGridView(ByVal g As Graphics) As Boolean
         ' Mono's printer graphics place text at one point a unit whatever the page unit, so a printed
-        ' page is drawn in points (0.72 to a hundredth of an inch); a preview keeps the page's units.
+        ' page is drawn in points (a hundredth of an inch is 0.72 point); a preview keeps the page's units.
         Dim k As Single = 1
         If Not Document.PrintController.IsPreview Then g.PageUnit = GraphicsUnit.Point : k = 0.72F
         If CurrentRow = 0 Then Measure(g)
