@@ -87,7 +87,7 @@ Partial Public Class AllocationSheet
                 End Select
                 ' Only months 1 to 12 and years 2000 to 2100 are accepted. Bad input raises
                 ' Errored instead of throwing.
-                If v(0) <= 0 Or v(0) > 12 Or v(1) < 2000 Or v(1) > 2100 Then
+                If Not IsNumeric(v(0)) OrElse Not IsNumeric(v(1)) OrElse (v(0) <= 0 Or v(0) > 12 Or v(1) < 2000 Or v(1) > 2100) Then
                     RaiseEvent Errored(Ecode.InvalidYearMonthFormat)
                     Exit Property
                 End If
@@ -176,7 +176,7 @@ Partial Public Class AllocationSheet
                 AddHandler rd.MouseLeave, AddressOf rd_MouseLeave
                 AddHandler rd.ResourceDayClick, AddressOf rd_ResourceDayClicked
                 AddHandler rd.ResourceDayDblClick, AddressOf rd_ResourceDayDblClick
-                rd.InnerDate = CDate((j + 1) & "-" & MonthName(_month, True) & _year)
+                rd.InnerDate = CDate((j + 1) & "-" & MonthName(_month, True) & "-" & _year)
                 rd.Resource = Resources.Item(ResourcesIndex).text
                 rd.BorderStyle = Windows.Forms.BorderStyle.FixedSingle
                 DaysCol.Add(rd)
@@ -251,6 +251,9 @@ Partial Public Class AllocationSheet
     Private Sub lbl_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim LGB As New Drawing2D.LinearGradientBrush(CType(sender, Windows.Forms.Label).ClientRectangle, Drawing.Color.Goldenrod, Drawing.Color.Yellow, Drawing2D.LinearGradientMode.Horizontal)
         e.Graphics.FillRectangle(LGB, CType(sender, Windows.Forms.Label).ClientRectangle)
-        e.Graphics.DrawString(CType(sender, Windows.Forms.Label).Text, New Drawing.Font("Verdana", 8, FontStyle.Bold, GraphicsUnit.Point), Brushes.Black, 0, CType(sender, Windows.Forms.Label).ClientRectangle.Height / 2)
+        Dim F As New Drawing.Font("Verdana", 8, FontStyle.Bold, GraphicsUnit.Point)
+        e.Graphics.DrawString(CType(sender, Windows.Forms.Label).Text, F, Brushes.Black, 0, CType(sender, Windows.Forms.Label).ClientRectangle.Height / 2)
+        F.Dispose()
+        LGB.Dispose()
     End Sub
 End Class

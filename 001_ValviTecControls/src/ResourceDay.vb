@@ -59,25 +59,28 @@ Friend Class ResourceDay
         ' Zero or negative leaves the cell blank.
         If _pctocc <= 0 Then exit sub
         dim gradBrush As LinearGradientBrush
+        Dim F As New Font("Verdana", 6, FontStyle.Bold, GraphicsUnit.Point)
         if boundarycrossed then
             gradBrush = New LinearGradientBrush(Me.ClientRectangle, _
             Color.Red, _
             Color.Pink, _
             LinearGradientMode.Vertical)
             e.Graphics.FillRectangle(gradBrush, Me.ClientRectangle)
-            e.Graphics.DrawString(_pctocc & "%", New Font("Verdana", 6, FontStyle.Bold, GraphicsUnit.Point), Brushes.Black, 0, (Me.ClientRectangle.Height) / 2)
+            e.Graphics.DrawString(_pctocc & "%", F, Brushes.Black, 0, (Me.ClientRectangle.Height) / 2)
         else
             Dim rect As Rectangle = Me.ClientRectangle
             ' Bar height scales with the control, e.g. 50 percent of a 230-pixel cell gives 115
-            ' pixels.
-            rect.Height = _pctocc / 100 * Me.Height
+            ' pixels, and is at least one pixel.
+            rect.Height = Math.Max(1, _pctocc / 100 * Me.Height)
             gradBrush = New LinearGradientBrush(rect, _
                 Color.Green, _
                 Color.White, _
                 LinearGradientMode.Vertical)
             e.Graphics.FillRectangle(gradBrush, rect)
-            e.Graphics.DrawString(_pctocc & "%", New Font("Verdana", 6, FontStyle.Bold, GraphicsUnit.Point), Brushes.Black, 0, (Me.ClientRectangle.Height) / 2)
+            e.Graphics.DrawString(_pctocc & "%", F, Brushes.Black, 0, (Me.ClientRectangle.Height) / 2)
         End If
+        gradBrush.Dispose()
+        F.Dispose()
     End Sub
 
     Private Sub ResourceDay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -111,5 +114,6 @@ Friend Class ResourceDay
 
         Next
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class

@@ -239,7 +239,7 @@ Public Class CalendarBRIVONOR
 
         Get
 
-            If dayno + StartDay - 1 > CurMdays Then
+            If dayno > CurMdays Then
 
                 MsgBox("The number exceeds the number of days in a month", MsgBoxStyle.Information)
                 Return Nothing
@@ -385,15 +385,15 @@ Public Class CalendarBRIVONOR
             Panel2.Controls.Add(w)
         Next
         INITLOAD = False
-        Value = Date.Now
 
         ' Resize can fire before the boxes exist. On Error Resume Next hides the resulting index
         ' errors, so layout is applied explicitly once the boxes exist.
         Calendar_Resize(New Object, New System.EventArgs)
 
-        ' This runs the rebuild directly, so day numbers, types and weekend marks are set even if
-        ' setting Value raised no month change.
+        ' This runs the rebuild directly, so day numbers, types and weekend marks are set before
+        ' today is selected, as setting Value raises no month change within the shown month.
         YearMonth1_ValueChanged()
+        Value = Date.Now
     End Sub
     Private Sub YearMonth1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 

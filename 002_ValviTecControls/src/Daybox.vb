@@ -137,8 +137,8 @@ Class Daybox
                     chkMakebig.Hide()
                 Case Enumerators.TypeofDay.CurrentMonth
                     lstItems.BackColor = _CurrentMonthColor
-                    lblDayno.BackColor = _CurrentMonthColor
-                    chkMakebig.BackColor = _CurrentMonthColor
+                    lblDayno.BackColor = If(_IsHoliday, _HolidayColor, _CurrentMonthColor)
+                    chkMakebig.BackColor = If(_IsHoliday, _HolidayColor, _CurrentMonthColor)
                     ' The checkbox shows only when hover growth is off, so the two ways of
                     ' enlarging a cell never both apply.
                     If Not DayPOP Then chkMakebig.Show() Else chkMakebig.Hide()
@@ -169,13 +169,15 @@ Class Daybox
         BigWd = MySize.Width * 3 / 2
         BigHt = MySize.Height * 3 / 2
         breakupValW = 10
-        ' The loop runs only while the stored deltaW truncates to zero, so later calls keep
-        ' the step size already set. Example: 144 by 126 at both sizes gives deltaW 72/10 =
-        ' 7.2, leaves breakupValW at 9, and gives deltaH 63/9 = 7.
+        deltaW = 0
+        ' The loop runs while deltaW truncates to zero, and breakupValW is left at the divisor
+        ' that gave it. Example: 144 by 126 at both sizes gives deltaW 72/10 = 7.2, leaves
+        ' breakupValW at 10, and gives deltaH 63/10 = 6.3.
         Do While Int(deltaW) = 0
             deltaW = (BigWd - Me.Size.Width) / breakupValW
             breakupValW -= 1
         Loop
+        breakupValW += 1
         deltaH = (BigHt - Me.Size.Height) / breakupValW
     End Sub
     Private Sub lstItems_Mouseenter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstItems.MouseEnter
@@ -261,7 +263,7 @@ Class Daybox
         If chkMakebig.Checked Then
             ' This needs a Parent, and the cell takes the parent's size until it is unchecked.
             Me.Size = Me.Parent.Size
-            Me.Location = Me.Parent.Location
+            Me.Location = New Point(0, 0)
             Me.BringToFront()
         Else
             Me.Size = MySize

@@ -17,7 +17,7 @@ Public Class MonthYear
         RaiseEvent YearChanged()
         ' The arrow buttons look up lblMonth.Text in Months by exact match, so this text must
         ' equal one of those entries or the arrows do nothing.
-        lblMonth.Text = MonthName(Date.Now.Month)
+        lblMonth.Text = Months(Date.Now.Month - 1)
         RaiseEvent MonthChanged()
     End Sub
 
@@ -102,7 +102,7 @@ Public Class MonthYear
                     lblMonth.Text = Months(11)
                     RaiseEvent MonthChanged()
                 Case Else
-                    MsgBox("Invalid month", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Information)
+                    MsgBox("Invalid month", MsgBoxStyle.Critical)
                     Exit Property
             End Select
 
@@ -146,7 +146,7 @@ Public Class MonthYear
             If MonthIndex = 11 Then
                 'need to add one to year too
                 If nupdYear.Value = 2100 Then
-                    MsgBox("I cant go beyond this year", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Information)
+                    MsgBox("I cant go beyond this year", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
                 nupdYear.Value += 1
@@ -176,7 +176,7 @@ Public Class MonthYear
             If MonthIndex = 0 Then
                 'need to take one from year too
                 If nupdYear.Value = 1900 Then
-                    MsgBox("I cant go beyond this year", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Information)
+                    MsgBox("I cant go beyond this year", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
                 nupdYear.Value -= 1
@@ -205,7 +205,7 @@ Public Class MonthYear
         ' YearChanged comes from nupdYear only when the current year differs from the shown one.
         lblYear.Text = Year(Date.Now)
         nupdYear.Value = Year(Date.Now)
-        lblMonth.Text = MonthName(Date.Now.Month)
+        lblMonth.Text = Months(Date.Now.Month - 1)
         RaiseEvent MonthChanged()
     End Sub
 

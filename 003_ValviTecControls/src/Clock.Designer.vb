@@ -8,6 +8,7 @@ Partial Class Clock
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing Then Timer1.Dispose() : Graph.Dispose() : TMPIMG.Dispose()
         MyBase.Dispose(disposing)
     End Sub
 

@@ -56,14 +56,16 @@ Class BackupnRestore
         End Try
     End Sub
     Private Sub butBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butBackup.Click
+        Dim tr As Npgsql.NpgsqlTransaction = Nothing
         Try
             If lstAstables.Items.Count = 0 Then Exit Sub
             If MsgBox("This would clear backup tables and put the current table content into them. Do you want to proceed?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
             Dim i As Integer
-            ' Tables are cleared and refilled one at a time with no transaction. An exception
-            ' stops the loop, so earlier tables stay done and the failing table may be left empty.
+            ' Tables are cleared and refilled one at a time, each in its own transaction. An
+            ' exception stops the loop and rolls back the failing table, so earlier tables stay done.
             For i = 0 To lstAstables.Items.Count - 1
                 S(StatusMessage.Backingup_tables)
+                tr = CON.BeginTransaction
                 ' PostgreSQL folds unquoted names to lower case, so "_BKP" matches the "_bkp"
                 ' tables.
                 CMD.CommandText = "DELETE FROM FACTUALDATA." & lstAstables.Items(i) & "_BKP"
@@ -78,20 +80,25 @@ Class BackupnRestore
                                   lstAstables.Items(i)
                 CMD.Connection = CON
                 CMD.ExecuteNonQuery()
+                tr.Commit()
+                tr = Nothing
                 txtLog.Text += "Successfully backedup " & lstAstables.Items(i) + vbCrLf
             Next
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
+            If tr IsNot Nothing Then tr.Rollback()
             DE(ex)
         End Try
     End Sub
     Private Sub butRestoretables_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRestoretables.Click
+        Dim tr As Npgsql.NpgsqlTransaction = Nothing
         Try
             If lstAstables1.Items.Count = 0 Then Exit Sub
             If MsgBox("This would clear current tables and restore the backup table content into them. Do you want to proceed?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
             Dim i As Integer
             For i = 0 To lstAstables1.Items.Count - 1
                 S(StatusMessage.Restoring_tables)
+                tr = CON.BeginTransaction
                 ' Split keeps the text before the suffix, so "projdocs_bkp" gives "projdocs". The
                 ' match is case-sensitive.
                 CMD.CommandText = "DELETE FROM FACTUALDATA." & Split(CStr(lstAstables1.Items(i)), "_bkp")(0)
@@ -102,10 +109,13 @@ Class BackupnRestore
                                   " SELECT * FROM FACTUALDATA." & lstAstables1.Items(i)
                 CMD.Connection = CON
                 CMD.ExecuteNonQuery()
+                tr.Commit()
+                tr = Nothing
                 txtLog.Text += "Successfully restored " & Split(CStr(lstAstables1.Items(i)), "_bkp")(0) & vbCrLf
             Next
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
+            If tr IsNot Nothing Then tr.Rollback()
             DE(ex)
         End Try
     End Sub

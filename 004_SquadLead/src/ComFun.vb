@@ -73,7 +73,7 @@ Module ComFun
 
     Friend Function GetFileIcon(ByVal file As String)
         Try
-            Dim ext As String = file.Substring(InStrRev(file, ".") + 1)
+            Dim ext As String = file.Substring(InStrRev(file, "."))
             If ImgL.Images.ContainsKey(ext) Then
                 Return ImgL.Images.IndexOfKey(ext)
             End If
@@ -99,7 +99,7 @@ Module ComFun
                         SW.Write(text)
                     End Using
                 End Using
-                ret = Ms.GetBuffer
+                ret = Ms.ToArray
             End Using
             Return ret
         Catch ex As Exception
@@ -116,7 +116,7 @@ Module ComFun
                         SW.Write(filedata)
                     End Using
                 End Using
-                ret = Ms.GetBuffer
+                ret = Ms.ToArray
             End Using
             Return ret
         Catch ex As Exception
@@ -249,10 +249,9 @@ Module ComFun
                         TASKTEMPLATE = Replace(TASKTEMPLATE, "<12>", RDR.Item(11))
                         mbody = TASKTEMPLATE.Replace(vbLf, "<BR />")
                         su = ("Task New/Modify [" & RDR.Item(0)) & "]"
-
-                        RDR.Close()
-                        RDR.Dispose()
                     End If
+                    RDR.Close()
+                    RDR.Dispose()
 
             End Select
             Dim result As String = ""
@@ -497,6 +496,8 @@ Module ComFun
                 SE("Mail sent successfully " + token)
             End If
             smtpC = Nothing
+        Else
+            SE("Mail not sent " + token + ": " + e.Error.Message)
         End If
     End Sub
 

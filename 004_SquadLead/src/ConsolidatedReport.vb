@@ -113,6 +113,7 @@ Friend Class ConsolidatedReport
             RDR.Dispose()
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub
@@ -408,6 +409,7 @@ Friend Class ConsolidatedReport
                 Dim controller As System.Drawing.Printing.PrintController = PrintDocument1.PrintController
                 MyPrintPreviewDialog.ShowDialog()
                 PrintDocument1.PrintController = controller
+                MyPrintPreviewDialog.Dispose()
             End If
         Catch ex As Exception
             DE(ex)

@@ -22,7 +22,7 @@ Friend Class CustomText
             S(StatusMessage.Adding_new_custom_value)
             Dim SQL As String
             If EY(txtLabel) Then
-                MsgBox("Label is empty, add one", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Information, Nothing)
+                MsgBox("Label is empty, add one", MsgBoxStyle.Critical, Nothing)
                 Exit Sub
             End If
             ' The row is saved under the current project, but loading, lookup, update and delete
@@ -131,7 +131,7 @@ Friend Class CustomText
             ' changes the row's key.
             CMD.Parameters.AddWithValue("OLDLABEL", lstCustomText.SelectedItem.ToString)
             CMD.ExecuteNonQuery()
-            lstCustomText.SelectedValue = txtLabel.Text.Trim
+            lstCustomText.Items(lstCustomText.SelectedIndex) = txtLabel.Text.Trim
             txtLabel.Clear()
             txtText.Clear()
             CMD.Parameters.Clear()

@@ -50,7 +50,7 @@ Friend Class DeletableItems
                 ' 1 and line up with their columns.
                 For y = 1 To Me.ListView1.Columns.Count - 1
                     With LVI.SubItems
-                        .Add(ComFun.RDR.Item(y))
+                        .Add(ComFun.RDR.Item(y).ToString)
                     End With
 
                 Next
@@ -81,6 +81,7 @@ Friend Class DeletableItems
             ComFun.S(ComFun.StatusMessage.Ready_sir)
 
         Catch ex As Exception
+            If ComFun.RDR IsNot Nothing Then ComFun.RDR.Close()
             ComFun.DE(ex)
         End Try
     End Sub

@@ -19,8 +19,8 @@ Class DocmentTypes
             RDR = CMD.ExecuteReader
             CMD.Parameters.Clear()
             While RDR.Read
-                ' Each entry is stored as "type#seqno", e.g. "Minutes#3"; the other handlers split
-                ' on "#" to get the type name (part 0) and sequence number (part 1).
+                ' Each entry is stored as "type#seqno", e.g. "Minutes#3"; the other handlers take
+                ' the type name before the last "#" and the sequence number after it.
                 lstDocTypes.Items.Add(RDR(0).ToString & "#" & RDR(1).ToString)
             End While
             RDR.Close()
@@ -65,7 +65,7 @@ Class DocmentTypes
             str = "DELETE FROM FACTUALDATA.PROJDOCTYPES WHERE DOCUMENTTYPE=@doctype AND PROJECT=@project"
             CMD.CommandText = str
             CMD.Parameters.Clear()
-            CMD.Parameters.AddWithValue("@doctype", lstDocTypes.Text.Split("#")(0))
+            CMD.Parameters.AddWithValue("@doctype", lstDocTypes.Text.Substring(0, lstDocTypes.Text.LastIndexOf("#")))
             CMD.Parameters.AddWithValue("@project", If(Selected_project, ""))
             CMD.Connection = CON
             CMD.ExecuteNonQuery()
@@ -75,7 +75,7 @@ Class DocmentTypes
             str = "DELETE FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTTYPE=@doctype AND PROJECT=@project"
             CMD.CommandText = str
             CMD.Parameters.Clear()
-            CMD.Parameters.AddWithValue("@doctype", lstDocTypes.Text.Split("#")(0))
+            CMD.Parameters.AddWithValue("@doctype", lstDocTypes.Text.Substring(0, lstDocTypes.Text.LastIndexOf("#")))
             CMD.Parameters.AddWithValue("@project", If(Selected_project, ""))
             CMD.Connection = CON
             CMD.ExecuteNonQuery()
@@ -93,10 +93,10 @@ Class DocmentTypes
     Private Sub lstDocTypes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDocTypes.SelectedIndexChanged
         Try
             If lstDocTypes.SelectedItem Is Nothing Then Exit Sub
-            txtNewDoctype.Text = lstDocTypes.Text.Split("#")(0)
+            txtNewDoctype.Text = lstDocTypes.Text.Substring(0, lstDocTypes.Text.LastIndexOf("#"))
             ' The string converts implicitly to Decimal; a value outside 0-200 throws and is
             ' passed to DE.
-            NumericUpDown1.Value = lstDocTypes.Text.Split("#")(1)
+            NumericUpDown1.Value = lstDocTypes.Text.Substring(lstDocTypes.Text.LastIndexOf("#") + 1)
         Catch ex As Exception
             DE(ex)
         End Try
@@ -113,7 +113,7 @@ Class DocmentTypes
             CMD.Parameters.AddWithValue("@project", If(Selected_project, ""))
             ' The type name comes from the selected entry, not from the text box, so only the
             ' sequence number can change.
-            CMD.Parameters.AddWithValue("@doctype", lstDocTypes.Text.Split("#")(0))
+            CMD.Parameters.AddWithValue("@doctype", lstDocTypes.Text.Substring(0, lstDocTypes.Text.LastIndexOf("#")))
             CMD.Connection = CON
             CMD.ExecuteNonQuery()
             CMD.Parameters.Clear()

@@ -11,8 +11,8 @@ Class DocumentMeetingsnNotes
         ' Top-level nodes are document types; only their child nodes are documents.
         If tvwDocuments.SelectedNode.Parent Is Nothing Then Exit Sub
         Try
-            ' The name is the node text cut before "(" and the version is the node's Tag.
-            Dim FormDocument As New Documents(True, tvwDocuments.SelectedNode.Text.Split("("c)(0).Trim, CStr(tvwDocuments.SelectedNode.Tag))
+            ' The name is the node text cut before the last "(" and the version is the node's Tag.
+            Dim FormDocument As New Documents(True, tvwDocuments.SelectedNode.Text.Substring(0, tvwDocuments.SelectedNode.Text.LastIndexOf("(")).Trim, CStr(tvwDocuments.SelectedNode.Tag))
             FormDocument.MdiParent = newMain
             FormDocument.Show()
         Catch ex As Exception
@@ -29,9 +29,9 @@ Class DocumentMeetingsnNotes
             Lister1.ClearMeetings()
             S(StatusMessage.Loading_todays_meetings)
             ' Participants are held as a comma-separated list, so the four tests match the user
-            ' alone, at the start, in the middle or at the end of it. Today's date comes from the
+            ' in the middle, at the end, at the start or alone in it. Today's date comes from the
             ' local clock and is written into the SQL as yyyy-MM-dd.
-            Dim myCMD As String = "SELECT  DATETIME,ENDTIME FROM FACTUALDATA.MEETINGS WHERE ((CHAIREDBY=@loggeduser OR  PARTICIPANTS LIKE '%,' || @loggeduser || '%' OR PARTICIPANTS LIKE '%' || @loggeduser || ',%' OR PARTICIPANTS=@loggeduser)) AND DATE(DATETIME)='" & Format(Date.Now, "yyyy-MM-dd") & "' AND PROJECT=@project ORDER BY DATETIME desc"
+            Dim myCMD As String = "SELECT  DATETIME,ENDTIME FROM FACTUALDATA.MEETINGS WHERE ((CHAIREDBY=@loggeduser OR  PARTICIPANTS LIKE '%,' || @loggeduser || ',%' OR PARTICIPANTS LIKE '%,' || @loggeduser OR PARTICIPANTS LIKE @loggeduser || ',%' OR PARTICIPANTS=@loggeduser)) AND DATE(DATETIME)='" & Format(Date.Now, "yyyy-MM-dd") & "' AND PROJECT=@project ORDER BY DATETIME desc"
             ' The shared command still carries parameters from the last query, so they are cleared
             ' before new ones are bound.
             CMD.Parameters.Clear()
@@ -71,6 +71,7 @@ Class DocumentMeetingsnNotes
         ElseIf UserIs = UserType.ProjectUser Then
             tlstpOpenDetails.Enabled = True
             tlstpRemove.Enabled = False
+            tlstpOpenRead.Enabled = True
         Else
             tlstpOpenDetails.Enabled = True
             tlstpRemove.Enabled = True
@@ -133,7 +134,7 @@ Class DocumentMeetingsnNotes
             Dim selecteddocument As String, selecteddocumentVersion As String, selectedproject As String = Selected_project
             ' The name is trimmed when it is bound as a parameter; the version comes from the Tag
             ' set in LoadDocuments.
-            selecteddocument = tvwDocuments.SelectedNode.Text.Split("("c)(0)
+            selecteddocument = tvwDocuments.SelectedNode.Text.Substring(0, tvwDocuments.SelectedNode.Text.LastIndexOf("("))
             selecteddocumentVersion = CStr(tvwDocuments.SelectedNode.Tag)
             Dim myCMD As String = "DELETE FROM FACTUALDATA.PROJDOCS WHERE PROJECT=@project  AND DOCUMENTNAME=@documentname AND VERSION=@version"
             CMD.Parameters.Clear()
@@ -256,7 +257,7 @@ Class DocumentMeetingsnNotes
                 RDR = CMD.ExecuteReader
                 Do While RDR.Read
                     ' The node key is "name|version" and the text is "name(size K)". Handlers get
-                    ' the name back by splitting this text at the first "(", so the format must
+                    ' the name back by cutting this text at the last "(", so the format must
                     ' stay as it is. Int rounds down: 5000 bytes shows as "(4 K)", and anything
                     ' under 1024 bytes shows as "(0 K)".
                     createdNode = tvwDocuments.Nodes(tvwDocuments.Nodes(getdocindex).Text).Nodes.Add(RDR.Item(0).ToString + "|" + RDR.Item(1).ToString _
@@ -306,18 +307,18 @@ Class DocumentMeetingsnNotes
             Dim filedata() As Byte = New Byte(1) {1, 2}
             ' GetFileName keeps only the file-name part of the stored document name, so the file
             ' is written directly inside TEMP_DIR_PATH.
-            Dim downloadedLocation As String = TEMP_DIR_PATH & "\" & System.IO.Path.GetFileName(thisDocNode.Text.Split(CChar("("))(0).Trim)
+            Dim downloadedLocation As String = TEMP_DIR_PATH & "\" & System.IO.Path.GetFileName(thisDocNode.Text.Substring(0, thisDocNode.Text.LastIndexOf("(")).Trim)
             Dim bdc As Boolean
             Try
                 S(StatusMessage.Downloading_Selected_Document)
-                Dim thisDocname As String = thisDocNode.Text.Split("("c)(0).Trim
-                ' The query does not filter on version, so when several versions share a name, the
-                ' last row read overwrites the earlier ones.
-                Dim myCMD As String = "SELECT DOCUMENT,SIZE FROM FACTUALDATA.PROJDOCS WHERE PROJECT=@project  AND DOCUMENTNAME = @documentname"
+                Dim thisDocname As String = thisDocNode.Text.Substring(0, thisDocNode.Text.LastIndexOf("(")).Trim
+                ' The version is the one kept in the node's Tag.
+                Dim myCMD As String = "SELECT DOCUMENT,SIZE FROM FACTUALDATA.PROJDOCS WHERE PROJECT=@project  AND DOCUMENTNAME = @documentname AND VERSION=@version"
                 CMD.Parameters.Clear()
                 CMD.CommandText = myCMD
                 CMD.Parameters.AddWithValue("@project", Selected_project)
                 CMD.Parameters.AddWithValue("@documentname", thisDocname)
+                CMD.Parameters.AddWithValue("@version", CStr(thisDocNode.Tag))
                 CMD.Connection = CON
                 RDR = CMD.ExecuteReader
                 Do While RDR.Read
@@ -337,7 +338,7 @@ Class DocumentMeetingsnNotes
                 MsgBox("No such document exists currently. Please refresh", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
-            Dim FsInput As New System.IO.FileStream(downloadedLocation, IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write, IO.FileShare.None)
+            Dim FsInput As New System.IO.FileStream(downloadedLocation, IO.FileMode.Create, System.IO.FileAccess.Write, IO.FileShare.None)
             Dim BwInput As New System.IO.BinaryWriter(FsInput)
             Dim intLength As Integer = CInt(BwInput.BaseStream.Length)
             BwInput.Write(filedata)

@@ -125,7 +125,7 @@ Friend Class Documents
         Dim FileBytes As Byte() = {1, 2} 'DO NOT DELETE THIS LINO                    SL_1.0.1544.11022
         Try
             ' FileShare.None makes the open fail if another process holds the file. DE reports
-            ' that failure and the upload carries on.
+            ' that failure and nothing is uploaded.
             Dim FileStream As System.IO.FileStream = New System.IO.FileStream(Me.ofdDocs.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.None)
             Dim BinaryReader As System.IO.BinaryReader = New System.IO.BinaryReader(FileStream)
             Dim FileLength As Long = BinaryReader.BaseStream.Length
@@ -134,6 +134,7 @@ Friend Class Documents
             FileStream.Close()
         Catch er As Exception
             DE(er)
+            Exit Sub
         End Try
         Try
             Dim reader As New NpgsqlDataAdapter
@@ -201,14 +202,14 @@ Friend Class Documents
         Try
             S(StatusMessage.Downloading_Selected_Document)
             Dim doc = Me.txtDocname.Text  'document name
-            ' There is no version filter here. Every matching row replaces FileBytes, so the last
-            ' row read is the one written.
-            Dim sql = "SELECT DOCUMENT,SIZE FROM FACTUALDATA.PROJDOCS WHERE PROJECT=:project   AND DOCUMENTNAME = :docname"
+            ' The row is the one with this document's name and version.
+            Dim sql = "SELECT DOCUMENT,SIZE FROM FACTUALDATA.PROJDOCS WHERE PROJECT=:project   AND DOCUMENTNAME = :docname AND VERSION=:version"
             CMD.CommandText = sql
             CMD.Connection = CON
             CMD.Parameters.Clear()
             CMD.Parameters.Add(New NpgsqlParameter(":project", Selected_project))
             CMD.Parameters.Add(New NpgsqlParameter(":docname", doc))
+            CMD.Parameters.Add(New NpgsqlParameter(":version", Version))
             RDR = CMD.ExecuteReader
             While RDR.Read
                 FileBytes = DecompressFileBytes(RDR(0), RDR(1))
@@ -226,12 +227,16 @@ Friend Class Documents
             Exit Sub
         End If
         ' FileMode.Create overwrites any existing file at that path.
-        Dim FileStream As System.IO.FileStream = New System.IO.FileStream(strfl, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None)
-        Dim BinaryWriter As System.IO.BinaryWriter = New System.IO.BinaryWriter(FileStream)
-        Dim FileLength As Integer = BinaryWriter.BaseStream.Length
-        BinaryWriter.Write(FileBytes)
-        BinaryWriter.Close()
-        FileStream.Close()
+        Try
+            Using FileStream As System.IO.FileStream = New System.IO.FileStream(strfl, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None)
+                Dim BinaryWriter As System.IO.BinaryWriter = New System.IO.BinaryWriter(FileStream)
+                Dim FileLength As Integer = BinaryWriter.BaseStream.Length
+                BinaryWriter.Write(FileBytes)
+                BinaryWriter.Close()
+            End Using
+        Catch ex As Exception
+            DE(ex)
+        End Try
 
     End Sub
 

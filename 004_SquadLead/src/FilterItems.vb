@@ -178,10 +178,10 @@ Friend Class FilterItems
             Dim statsNode As Integer
             Dim fetchSql As String
             For i As Integer = 0 To Me.tvwResources.Nodes.Count - 1
-                ' ASSIGNEDTO is matched as a comma-separated list. The three patterns cover the
-                ' user in the middle or at the end, at the start, or as the whole value. For
-                ' example, "ann,bob" matches @user "bob" through '%,bob%'.
-                fetchSql = "SELECT TASKID,SUMMARY,TASKSTATUS,LTID FROM FACTUALDATA.TASKS WHERE PROJECT=@project AND (ASSIGNEDTO LIKE ('%,' || @user || '%') OR ASSIGNEDTO LIKE (@user || ',%') OR ASSIGNEDTO=@user) ORDER BY LTID,TASKSTATUS"
+                ' ASSIGNEDTO is matched as a comma-separated list. The four patterns cover the
+                ' user in the middle, at the end, at the start, or as the whole value. For
+                ' example, "ann,bob" matches @user "bob" through '%,bob'.
+                fetchSql = "SELECT TASKID,SUMMARY,TASKSTATUS,LTID FROM FACTUALDATA.TASKS WHERE PROJECT=@project AND (ASSIGNEDTO LIKE ('%,' || @user || ',%') OR ASSIGNEDTO LIKE ('%,' || @user) OR ASSIGNEDTO LIKE (@user || ',%') OR ASSIGNEDTO=@user) ORDER BY LTID,TASKSTATUS"
                 Using q As New NpgsqlCommand(fetchSql, ComFun.CON)
                 q.Parameters.AddWithValue("@project", ComFun.Selected_project)
                 q.Parameters.AddWithValue("@user", Me.tvwResources.Nodes.Item(i).Text)
@@ -219,6 +219,7 @@ Friend Class FilterItems
             Next
             S(ComFun.StatusMessage.Ready_sir)
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub
@@ -295,10 +296,10 @@ Friend Class FilterItems
             If touser = "%" Then
                 stsql = stsql & " AND ASSIGNEDTO LIKE @touser "
             Else
-                stsql = stsql & " AND (ASSIGNEDTO LIKE ('%,' || @touser || '%') OR ASSIGNEDTO LIKE (@touser || ',%') OR ASSIGNEDTO=@touser) "
+                stsql = stsql & " AND (ASSIGNEDTO LIKE ('%,' || @touser || ',%') OR ASSIGNEDTO LIKE ('%,' || @touser) OR ASSIGNEDTO LIKE (@touser || ',%') OR ASSIGNEDTO=@touser) "
             End If
             If auth = "%" And touser = "%" Then
-                stsql = stsql & " AND (ASSIGNEDTO NOT LIKE ('%,' || @me || '%') AND ASSIGNEDTO NOT LIKE (@me || ',%') AND ASSIGNEDTO<>@me) AND CREATEDBY<>@me"
+                stsql = stsql & " AND (ASSIGNEDTO NOT LIKE ('%,' || @me || ',%') AND ASSIGNEDTO NOT LIKE ('%,' || @me) AND ASSIGNEDTO NOT LIKE (@me || ',%') AND ASSIGNEDTO<>@me) AND CREATEDBY<>@me"
             End If
             ' Rows are ordered only for the Tasks control type.
             If Me.Type = ComFun.ControlType.Tasks Then
@@ -342,6 +343,7 @@ Friend Class FilterItems
             End Using
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub

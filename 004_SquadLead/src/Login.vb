@@ -194,23 +194,31 @@ Partial Friend Class Login
         Dim cmds() As String
         Dim i As Integer = 0
         Dim j As Integer = 0
-        cmds = txtCleanup.TextAsIs.Split(";")
-        ' Pooled connections of an earlier setup would point at the dropped database when setup
-        ' runs again in this session.
-        Npgsql.NpgsqlConnection.ClearAllPools()
-        CON.ConnectionString = "SERVER=" & txtConfiguredb.Text & ";Port=5432;User Id=" & txtUser.Text & ";Password=" & txtPassword.Text & ";Database=template1;"
-        CON.Open()
-        pgbStatus.Visible = True
-        j = cmds.GetUpperBound(0)
+        Try
+            cmds = txtCleanup.TextAsIs.Split(";")
+            ' Pooled connections of an earlier setup would point at the dropped database when setup
+            ' runs again in this session.
+            Npgsql.NpgsqlConnection.ClearAllPools()
+            CON.ConnectionString = "SERVER=" & txtConfiguredb.Text & ";Port=5432;User Id=" & txtUser.Text & ";Password=" & txtPassword.Text & ";Database=template1;"
+            CON.Open()
+            pgbStatus.Visible = True
+            j = cmds.GetUpperBound(0)
 
-        For i = 0 To cmds.GetUpperBound(0)
-            CMD.CommandText = cmds(i) & ";"
-            CMD.Connection = CON
-            CMD.ExecuteNonQuery()
-            pgbStatus.Value() = Int((i * 100) / j)
-        Next
-        CON.Close()
-        MsgBox("Cleaned up successfully", MsgBoxStyle.Exclamation)
-        pgbStatus.Visible = False
+            For i = 0 To cmds.GetUpperBound(0)
+                CMD.CommandText = cmds(i) & ";"
+                CMD.Connection = CON
+                CMD.ExecuteNonQuery()
+                pgbStatus.Value() = Int((i * 100) / j)
+            Next
+            CON.Close()
+            MsgBox("Cleaned up successfully", MsgBoxStyle.Exclamation)
+            pgbStatus.Visible = False
+        Catch ex As Exception
+            DE(ex)
+            pgbStatus.Visible = False
+            If CON.State = ConnectionState.Open Then
+                CON.Close()
+            End If
+        End Try
     End Sub
 End Class

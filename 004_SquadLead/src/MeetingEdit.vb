@@ -19,7 +19,7 @@ Friend Class MeetingEdit
             ' minutes gives Int(-0.5) = -1 and -30 Mod 60 = -30, so the text is "-1 hours,-30
             ' minutes".
             If txtDuration.Text.Substring(0, 1) = "-" Then
-                MsgBox("End time cannot be before start", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Information)
+                MsgBox("End time cannot be before start", MsgBoxStyle.Critical)
                 Exit Sub
             End If
             ' LoadUsers, LoadMeetingID and Delete also use CMD, so leftover parameters are cleared

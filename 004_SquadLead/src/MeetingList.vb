@@ -18,11 +18,12 @@ Friend Class MeetingList
             S(StatusMessage.Loading_meetings_for_the_month)
 
             ' Matches meetings the user chairs or appears in, where PARTICIPANTS is a
-            ' comma-separated list: after a comma, before a comma, or as the whole value. The date
+            ' comma-separated list: between commas, after the last comma, before the first one, or
+            ' as the whole value. The date
             ' range runs from day 1 to DaysInMonth of the shown month, so a 30-day month ends at
             ' day 30.
             Dim SQL As String = "SELECT DATETIME,SUMMARY,STATUS,MEETINGID FROM FACTUALDATA.MEETINGS WHERE " & _
-                                "((CHAIREDBY='{1}' OR  PARTICIPANTS LIKE'%,{1}%' OR PARTICIPANTS LIKE'%{1},%' OR PARTICIPANTS='{1}')) " & _
+                                "((CHAIREDBY='{1}' OR  PARTICIPANTS LIKE'%,{1},%' OR PARTICIPANTS LIKE'%,{1}' OR PARTICIPANTS LIKE'{1},%' OR PARTICIPANTS='{1}')) " & _
                                 "  AND DATE(DATETIME) BETWEEN '" & CalendarVL1.Year & "-" & CalendarVL1.Month & "-01' AND '" & CalendarVL1.Year & _
                                 "-" & CalendarVL1.Month & "-" & System.DateTime.DaysInMonth(CalendarVL1.Year, CalendarVL1.Month) & _
                                 "' ORDER BY DATETIME"
@@ -131,9 +132,7 @@ Friend Class MeetingList
             Dim SQL As String = "DELETE FROM FACTUALDATA.MEETINGS WHERE MEETINGID={0}"
             CMD.CommandText = String.Format(SQL, MTID)
             CMD.ExecuteNonQuery()
-            ' After a delete the form closes with OK instead of reloading the calendar.
-            Me.DialogResult = Windows.Forms.DialogResult.OK
-            Me.Close()
+            RefreshMeetings()
         Catch ex As Exception
             DE(ex)
         End Try

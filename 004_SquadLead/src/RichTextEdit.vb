@@ -178,6 +178,7 @@ Friend Class RichTextEdit
 
     Private Sub SetFontStyle(ByVal sender As Object, ByVal e As EventArgs)
         Dim CFont As Font = SelectionFont
+        If CFont Is Nothing Then Exit Sub
         Dim T As String = DirectCast(sender, ToolStripMenuItem).Text
 
         ' The match uses the menu text including its ampersand, so renaming a style item in the
@@ -372,12 +373,12 @@ Friend Class RichTextEdit
                         SelectionFont = CF
                     End If
                 Case Keys.Tab
-                    SelectionIndent = 1
+                    SelectionIndent += 1
             End Select
         ElseIf e.Control Or e.Shift Then
             ' Shift+Tab changes the indent only while the current indent is positive.
             If e.KeyCode = Keys.Tab And Me.SelectionIndent > 0 Then
-                SelectionIndent = -1
+                SelectionIndent -= 1
             End If
         Else
             If e.KeyCode = Keys.F3 Then
@@ -457,10 +458,9 @@ Friend Class RichTextEdit
     Private Sub DBRichTextbox_TextChanged(
     ByVal sender As Object,
     ByVal e As System.EventArgs) Handles Me.TextChanged
-        ' VB And does not short-circuit, so Focus() runs on every text change and moves focus into
-        ' this box. The hint shows only when that call returns False, the text is empty and the
-        ' hint is enabled.
-        If EnableShadow And Not Focus() And Me.Text = "" Then
+        ' The hint shows only when the box does not have the focus, the text is empty and the hint
+        ' is enabled.
+        If EnableShadow And Not Focused And Me.Text = "" Then
             ShadowControl.Show()
         Else
             ShadowControl.Hide()

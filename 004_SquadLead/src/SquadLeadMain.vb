@@ -36,10 +36,6 @@ Friend Class SquadLeadMain
 #End Region
 
 #Region "Enable_disable"
-    ''' <summary>
-    ''' Does not touch butBackup or UserInformationToolStripMenuItem. Those keep the state left by
-    ''' the previous role.
-    ''' </summary>
     Private Sub AdminPermissions()
         '*** Menu
         NewTaskToolStripMenuItem.Enabled = True
@@ -55,8 +51,10 @@ Friend Class SquadLeadMain
         DocumentTypesToolStripMenuItem.Enabled = True
         ResetPasswordToolStripMenuItem.Enabled = True
         CustomMenuItemsToolStripMenuItem.Enabled = True
+        UserInformationToolStripMenuItem.Enabled = True
         Dockabletoolbar2.Enabled = True
         '*** Toolbar
+        butBackup.Enabled = False
         butChangepwd.Enabled = True
         butDocTypes.Enabled = True
         butgraphs.Enabled = True
@@ -561,8 +559,8 @@ Friend Class SquadLeadMain
                 Else
                     ISSSL = False
                 End If
-                ' A port field that is not a number throws here. The Catch then reports it, and
-                ' the role lookup below never runs.
+                ' A port field that is not a number throws here. The Catch then closes the reader
+                ' and reports it, and the role lookup below never runs.
                 SMTPPORT = CType(smtpObj(2), Integer)
             Else
                 UserIs = UserType.Undefined
@@ -618,6 +616,7 @@ Friend Class SquadLeadMain
             S(StatusMessage.Ready_sir)
 
         Catch x As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(x)
         End Try
     End Sub
@@ -952,6 +951,7 @@ Friend Class SquadLeadMain
         ' background.
         Dim backBrush As New System.Drawing.Drawing2D.LinearGradientBrush(CType(sender, ToolStrip).ClientRectangle, Color.Purple, Color.Pink, Drawing2D.LinearGradientMode.Vertical)
         e.Graphics.FillRectangle(backBrush, sender.ClientRectangle)
+        backBrush.Dispose()
     End Sub
 
     Private Sub butDocTypes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDocTypes.Click

@@ -26,6 +26,7 @@ Friend Class T783C
             RDR.Close()
             RDR.Dispose()
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub
@@ -34,6 +35,7 @@ Friend Class T783C
         txtQuery.Clear()
         txtQueryname.Clear()
         lsvResults.Clear()
+        VariableCol.Clear()
 
         Project = prj.Trim
         GetProjVars()
@@ -106,6 +108,7 @@ Friend Class T783C
             S(StatusMessage.Ready_sir)
 
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub
@@ -264,9 +267,9 @@ Friend Class T783C
             Next
 
             While RDR.Read
-                Dim oItem As ListViewItem = lsvResults.Items.Add(RDR.Item(0).ToString, CStr(RDR.Item(0)), 0)
+                Dim oItem As ListViewItem = lsvResults.Items.Add(RDR.Item(0).ToString, RDR.Item(0).ToString, 0)
                 For IRow = 1 To RDR.FieldCount - 1
-                    oItem.SubItems.Add(RDR.Item(IRow))
+                    oItem.SubItems.Add(RDR.Item(IRow).ToString)
                 Next
             End While
             RDR.Close()
@@ -274,6 +277,7 @@ Friend Class T783C
             S(StatusMessage.Ready_sir)
 
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub

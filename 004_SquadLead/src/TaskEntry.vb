@@ -140,28 +140,28 @@ Friend Class TaskEntry
                         .AddWithValue("PDURATION", upduExpected.Value)
                         Q += " PDURATION=:PDURATION,"
                     End If
-                    ' Replanned values are nested under REP_C, so they are sent only when the
-                    ' Replanned box changed in this edit and ends up checked. Unchecking sends
-                    ' REPLANNED alone and leaves the stored replanned dates as they were.
+                    ' Changed replanned values are sent whenever the Replanned box is checked.
+                    ' Unchecking sends REPLANNED alone and leaves the stored replanned dates as
+                    ' they were.
                     If REP_C Then
                         .AddWithValue("REPLANNED", chkReplanned.Checked)
                         Q += " REPLANNED=:REPLANNED,"
-                        If chkReplanned.Checked Then
-                            If RSD_C Then
-                                .AddWithValue("RSDATE", InDate(dtpReplannedStart.Value))
-                                Q += " RSDATE=:RSDATE,"
-                            End If
-                            If RED_C Then
-                                .AddWithValue("REDATE", InDate(dtpReplannedEnd.Value))
-                                Q += " REDATE=:REDATE,"
-                            End If
-                            If RDU_C Then
-                                .AddWithValue("RDURATION", upduReplanned.Value)
-                                Q += " RDURATION=:RDURATION,"
-                            End If
-                        End If
-
                     End If
+                    If chkReplanned.Checked Then
+                        If RSD_C Then
+                            .AddWithValue("RSDATE", InDate(dtpReplannedStart.Value))
+                            Q += " RSDATE=:RSDATE,"
+                        End If
+                        If RED_C Then
+                            .AddWithValue("REDATE", InDate(dtpReplannedEnd.Value))
+                            Q += " REDATE=:REDATE,"
+                        End If
+                        If RDU_C Then
+                            .AddWithValue("RDURATION", upduReplanned.Value)
+                            Q += " RDURATION=:RDURATION,"
+                        End If
+                    End If
+
 
                     If ADU_C Then
                         .AddWithValue("ADURATION", upduActual.Value)
@@ -238,7 +238,7 @@ Friend Class TaskEntry
                     .AddWithValue("PROGRESS", cboProg.Text)
                 End With
 
-                Q = "INSERT INTO FACTUALDATA.TASKS(PROJECT,MODULE,ASSIGNEDTO,CREATEDBY,TASKTYPE,TASKSTATUS,SUMMARY,DETAILS,PSDATE,PEDATE,PDURATION,RSDATE,REDATE,RDURATION,ADURATION,ASDATE,AEDATE,COMMENTS,LASTUPTID,LASTUPTTIME,LTID,PROGRESS,WKEND1,WKEND2)VALUES(:PROJECT,:MODULE,:ASSIGNEDTO,:CREATEDBY,:TASKTYPE,:TASKSTATUS,:SUMMARY,:DETAILS,:PSDATE,:PEDATE,:PDURATION,:RSDATE,:REDATE,:RDURATION,:ADURATION,:ASDATE,:AEDATE,:COMMENTS,:LASTUPTID,:LASTUPTTIME,:LTID,:PROGRESS,:WKEND1,:WKEND2)"
+                Q = "INSERT INTO FACTUALDATA.TASKS(PROJECT,MODULE,ASSIGNEDTO,CREATEDBY,TASKTYPE,TASKSTATUS,SUMMARY,DETAILS,PSDATE,PEDATE,PDURATION,RSDATE,REDATE,RDURATION,REPLANNED,ADURATION,ASDATE,AEDATE,COMMENTS,LASTUPTID,LASTUPTTIME,LTID,PROGRESS,WKEND1,WKEND2)VALUES(:PROJECT,:MODULE,:ASSIGNEDTO,:CREATEDBY,:TASKTYPE,:TASKSTATUS,:SUMMARY,:DETAILS,:PSDATE,:PEDATE,:PDURATION,:RSDATE,:REDATE,:RDURATION,:REPLANNED,:ADURATION,:ASDATE,:AEDATE,:COMMENTS,:LASTUPTID,:LASTUPTTIME,:LTID,:PROGRESS,:WKEND1,:WKEND2)"
 
             End If
             CMD.CommandText = Q
@@ -762,7 +762,7 @@ Friend Class TaskEntry
     End Sub
 
     Private Sub chkReplanned_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkReplanned.CheckedChanged
-        If chkReplanned.Checked Then
+        If chkReplanned.Checked And chkReplanned.Enabled Then
             'include replanned details
             dtpReplannedEnd.Enabled = True
             dtpReplannedStart.Enabled = True

@@ -104,6 +104,7 @@ Friend Class UserInfodisplay
                 Yni4Queries.SetProp(False, False, False, False)
                 ynibkp.Yes = False
                 Yni4Meetings.SetProp(False, False, False, False)
+                lblType_of_User.Text = "Type of user"
         End Select
         ' Only the four project-level roles hold projects, so only they query the database.
         If ComFun.UserIs <> UserType.Undefined And ComFun.UserIs <> UserType.SuperAdmin Then
@@ -180,8 +181,9 @@ Friend Class UserInfodisplay
             '
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
-            ' After a failure the Ready status is not shown, and the boxes keep whatever rows were
-            ' read before it.
+            ' After a failure the reader is closed, the Ready status is not shown, and the boxes
+            ' keep whatever rows were read before it.
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub

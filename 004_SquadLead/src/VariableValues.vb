@@ -37,10 +37,10 @@ Friend Class VariableValues
                             Exit Sub
                         End If
                         entry = num.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                        StrReturn &= "" & entry & ","
                     End If
-                    StrReturn &= "" & entry & ","
                 Next
-                StrReturn = StrReturn.Substring(0, StrReturn.Length - 1)
+                StrReturn = StrReturn.TrimEnd(","c)
                 VarValReturn = StrReturn
         End Select
 

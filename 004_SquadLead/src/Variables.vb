@@ -50,6 +50,7 @@ Friend Class Variables
             RDR.Dispose()
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
 
@@ -71,7 +72,7 @@ Friend Class Variables
             S(StatusMessage.Deleting_variable)
             Dim sqlStr As String = "DELETE FROM FACTUALDATA.PROJVARS WHERE PROJECT=@project AND VARIABLE=@variable"
             ' Nothing is deleted until the user confirms.
-            If Not ConfirmDelete(ItemType.Project_variable) = True Then Exit Sub
+            If Not ConfirmDelete(ItemType.Project_variable) = True Then S() : Exit Sub
             CMD.CommandText = sqlStr
             CMD.Connection = CON
             CMD.Parameters.Clear()

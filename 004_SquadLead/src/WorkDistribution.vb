@@ -87,7 +87,7 @@ Friend Class WorkDistribution
 
                 Dim wkendCnt As Integer = 0
 
-                Dim WkendBool As Boolean
+                Dim WkendBool As Boolean = False
                 For ii As Integer = 0 To diff - 1
                     If (DateAdd(DateInterval.Day, ii, sdf).DayOfWeek = DayOfWeek.Saturday) AndAlso (Not RDR(7)) Then
                         wkendCnt += 1
@@ -101,7 +101,7 @@ Friend Class WorkDistribution
                     End If
                 Next
 
-                If WkendBool Then
+                If WkendBool Or diff = wkendCnt Then
 
                     For i As Integer = 0 To ResultDt.Length - 1
                         For j As Integer = 0 To Result.Length - 1
@@ -130,12 +130,13 @@ Friend Class WorkDistribution
                     strIds &= ", " & intIDs(xx)
                 Next
 
-                MsgBox("I am not showing a task as the task falls on weekends, but seems, weekend is false for TaskID " & strIds, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Information)
+                MsgBox("I am not showing a task as the task falls on weekends, but seems, weekend is false for TaskID " & strIds, MsgBoxStyle.Critical)
             End If
 
 
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
+            If RDR IsNot Nothing Then RDR.Close()
             DE(ex)
         End Try
     End Sub
