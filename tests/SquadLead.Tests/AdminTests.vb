@@ -116,6 +116,12 @@ Public Class AdminTests
                    Assert.Contains("Successfully restored projects", b.txtLog.Text)
                    b.butVacuum.PerformClick()
                    Assert.Equal(2, Messages.Count)
+                   ' A restore whose insert fails leaves the live table as it was.
+                   Db.Scalar("INSERT INTO FACTUALDATA.PROJECTS_BKP SELECT * FROM FACTUALDATA.PROJECTS_BKP WHERE PROJECTID='Zeus'")
+                   Reply(DialogResult.Yes, DialogResult.OK)
+                   b.butRestoretables.PerformClick()
+                   Assert.Contains("duplicate key", Messages.Last)
+                   Assert.Equal(2L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJECTS"))
                    b.Close()
                End Sub)
     End Sub
@@ -132,6 +138,10 @@ Public Class AdminTests
                        Assert.Equal("Zeus", .txtAdminof.Text.Trim)
                        Assert.True(.Yni4Tasks.YesNoIndicator2.Yes)
                        Assert.False(.Yni4Modules.YesNoIndicator2.Yes)
+                       ' Refreshed for a user with no role, the panel no longer names the old one.
+                       ComFun.UserIs = ComFun.UserType.Undefined
+                       .SetUserPermissions()
+                       Assert.Equal("Type of user", .lblType_of_User.Text)
                    End With
                End Sub)
     End Sub

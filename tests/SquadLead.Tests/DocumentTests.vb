@@ -34,6 +34,13 @@ Public Class DocumentTests
                    Click(d, "butModifyDoctype")
                    newMain.RefreshDocs()
                    Assert.Equal({"Specs", "Minutes"}, Panel.tvwDocuments.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).Where(Function(t) t <> "Plans").ToArray)
+                   ' A name holding the separator is taken whole, and removing it leaves "Specs".
+                   AddDocType(d, "Specs#Old", 3)
+                   d.lstDocTypes.SelectedItem = "Specs#Old#3"
+                   Assert.Equal("Specs#Old", d.txtNewDoctype.Text)
+                   Reply(DialogResult.Yes)
+                   Click(d, "butDeleteDoctype")
+                   Assert.Equal("Specs", Db.Scalar("SELECT STRING_AGG(DOCUMENTTYPE, ',') FROM FACTUALDATA.PROJDOCTYPES WHERE DOCUMENTTYPE LIKE 'Specs%'"))
                    d.lstDocTypes.SelectedItem = "Minutes#1"
                    Reply(DialogResult.Yes)
                    Click(d, "butDeleteDoctype")
@@ -51,7 +58,7 @@ Public Class DocumentTests
                    Dim d As DocmentTypes = DocTypes()
                    AddDocType(d, "Plans", 1)
                    d.Close()
-                   Dim source As String = Path.Combine(Path.GetTempPath, "plan-" & Guid.NewGuid.ToString("N") & ".txt")
+                   Dim source As String = Path.Combine(Path.GetTempPath, "plan (draft)-" & Guid.NewGuid.ToString("N") & ".txt")
                    Dim content As Byte() = Text.Encoding.UTF8.GetBytes(String.Join(vbLf, Enumerable.Repeat("The plan of the project.", 200)))
                    File.WriteAllBytes(source, content)
                    newMain.RefreshDocs()
@@ -69,10 +76,26 @@ Public Class DocumentTests
                    Dim stored As Byte() = CType(Db.Scalar("SELECT DOCUMENT FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTNAME=@p0 AND VERSION='1.0'", name), Byte())
                    Assert.True(stored.Length < content.Length)
                    Assert.Equal(content, DecompressFileBytes(stored, content.Length))
+                   ' The stored stream ends with its gzip trailer, the length, and nothing after it.
+                   Assert.Equal(content.Length, BitConverter.ToInt32(stored, stored.Length - 4))
                    Assert.Equal(CLng(content.Length), Db.Scalar("SELECT SIZE FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTNAME=@p0", name))
                    up.Close()
-                   ' The panel lists it under its type; its details window saves a copy.
-                   Dim node As TreeNode = Panel.tvwDocuments.Nodes("Plans").Nodes(0)
+                   ' A second version of the same name; a file that cannot be opened uploads nothing.
+                   File.WriteAllText(source, "The second plan.")
+                   up = New Documents(False, "", "1.0") With {.MdiParent = newMain}
+                   up.Show()
+                   up.txtVersion.Text = "2.0"
+                   Using lock As New FileStream(source, FileMode.Open, FileAccess.Read, FileShare.None)
+                       ChooseFile(source)
+                       Reply(DialogResult.OK)
+                       up.butAttachnewdoc.PerformClick()
+                   End Using
+                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJDOCS WHERE VERSION='2.0'"))
+                   ChooseFile(source)
+                   up.butAttachnewdoc.PerformClick()
+                   up.Close()
+                   ' The panel lists both under their type; the details window of the first saves a copy of it.
+                   Dim node As TreeNode = Panel.tvwDocuments.Nodes("Plans").Nodes.Cast(Of TreeNode).Single(Function(x) CStr(x.Tag) = "1.0")
                    Assert.Equal(name & "(4 K)", node.Text)
                    PanelMenu(Panel.ctxDocuments, node, Panel.tlstpOpenDetails)
                    Dim details As Documents = newMain.MdiChildren.OfType(Of Documents).Last
@@ -82,13 +105,26 @@ Public Class DocumentTests
                    UI.DoubleClick(details.txtDocname)
                    Assert.Equal(content, File.ReadAllBytes(copy))
                    details.Close()
-                   ' Open for reading writes it to the temp folder for the desktop's opener.
+                   ' Open for reading writes it over a longer earlier copy in the temp folder, for the
+                   ' desktop's opener.
+                   File.WriteAllBytes(Path.Combine(TEMP_DIR_PATH, name), New Byte(content.Length + 99) {})
                    Reply(DialogResult.OK)
-                   PanelMenu(Panel.ctxDocuments, Panel.tvwDocuments.SelectedNode, Panel.tlstpOpenRead)
+                   PanelMenu(Panel.ctxDocuments, node, Panel.tlstpOpenRead)
                    Assert.Equal(content, File.ReadAllBytes(Path.Combine(TEMP_DIR_PATH, name)))
+                   ' A project user may read a document after opening the menu on its type.
+                   Db.LoginAs("carol", "carol-pw", "Apollo")
+                   For Each n As TreeNode In {Panel.tvwDocuments.Nodes("Plans"), Panel.tvwDocuments.Nodes("Plans").Nodes(0)}
+                       Panel.tvwDocuments.SelectedNode = n
+                       Panel.ctxDocuments.Show(Panel.tvwDocuments, New Point(5, 5))
+                       Panel.ctxDocuments.Close()
+                   Next
+                   Assert.True(Panel.tlstpOpenRead.Enabled)
+                   Db.LoginAs("alice", "alice-pw", "Apollo")
+                   node = Panel.tvwDocuments.Nodes("Plans").Nodes.Cast(Of TreeNode).Single(Function(x) CStr(x.Tag) = "1.0")
                    Reply(DialogResult.Yes)
-                   PanelMenu(Panel.ctxDocuments, Panel.tvwDocuments.Nodes("Plans").Nodes(0), Panel.tlstpRemove)
-                   Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTNAME=@p0", name))
+                   PanelMenu(Panel.ctxDocuments, node, Panel.tlstpRemove)
+                   Assert.Equal("2.0", Db.Scalar("SELECT STRING_AGG(VERSION, ',') FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTNAME=@p0", name))
+                   Db.Scalar("DELETE FROM FACTUALDATA.PROJDOCS WHERE DOCUMENTNAME=@p0", name)
                End Sub)
     End Sub
 
@@ -173,6 +209,11 @@ Public Class DocumentTests
                    newMain.CustomMenuItemsToolStripMenuItem.PerformClick()
                    c = newMain.MdiChildren.OfType(Of CustomText).Single
                    c.lstCustomText.SelectedItem = "Signature"
+                   ' Renamed, it is listed under its new label and deleted by it.
+                   c.txtLabel.Text = "Sign-off"
+                   Click(c, "butModify")
+                   Assert.Equal({"Sign-off"}, c.lstCustomText.Items.Cast(Of String).ToArray)
+                   c.lstCustomText.SelectedItem = "Sign-off"
                    Reply(DialogResult.Yes)
                    Click(c, "butDelete")
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.CUSTOMTEXT"))
@@ -210,6 +251,12 @@ Public Class DocumentTests
                             End Sub)
                    editor.OpenFullScreen.PerformClick()
                    Assert.Equal("written in full screen", editor.Text.Trim)
+                   ' Text set by code leaves the focus where the user works.
+                   Dim other As New TextBox With {.Dock = DockStyle.Top}
+                   host.Controls.Add(other)
+                   other.Focus()
+                   editor.Text = ""
+                   Assert.True(other.Focused)
                    host.Close()
                End Sub)
     End Sub

@@ -7,6 +7,15 @@ Public Class LoginTests
     <Fact>
     Public Sub SetupCleanupAndSetupAgain()
         UI.Run(Sub()
+                   ' Clean up refused by the server is reported.
+                   Dim frm As Login = Db.LogOut()
+                   frm.chkExpand.Checked = True
+                   frm.chkIsPGSQLAdmin.Checked = True
+                   frm.txtUser.Text = Db.AdminUser
+                   frm.txtPassword.Text = "not the password"
+                   frm.butCleanup.PerformClick()
+                   Assert.Contains("password authentication failed", Messages.Last)
+                   frm.Close()
                    Db.SetupDatabase()
                    Messages.Clear()
                    Db.SetupDatabase()

@@ -69,8 +69,16 @@ Public Class MailTests
                        Dim reminder As String = Mails(maildir).Single(Function(m) m.Contains("From: bob@example.com"))
                        Assert.Contains("To: alice@example.com", reminder)
                        Assert.Contains("Cc: bob@example.com" & vbLf, reminder)
-                   Finally
+                       ' With the server gone, the status says the mail was not sent.
                        server.Kill()
+                       server.WaitForExit()
+                       TaskTests.Tree.trvItems.SelectedNode = TaskTests.Node("Core", "asstome", id)
+                       Reply(DialogResult.Yes)
+                       OnDialog(Sub(f) Click(f, "Cancel_Button"))
+                       TaskTests.TaskMenu(TaskTests.Tree.tlstpSendReminder)
+                       WaitFor(Function() newMain.tlstpMailStatus.Text.StartsWith("Mail not sent"))
+                   Finally
+                       If Not server.HasExited Then server.Kill()
                        Db.Scalar("UPDATE FACTUALDATA.PROJECTS SET SMTP='127.0.0.1,N,25' WHERE PROJECTID='Apollo'")
                    End Try
                End Sub)

@@ -51,12 +51,16 @@ Public Class MeetingTests
                    Assert.Equal(today & " 10:00:00|" & today & " 11:30:00|alice|bob|Room 2",
                                 Db.Scalar("SELECT TO_CHAR(DATETIME,'YYYY-MM-DD HH24:MI:SS')||'|'||TO_CHAR(ENDTIME,'YYYY-MM-DD HH24:MI:SS')||'|'||CHAIREDBY||'|'||PARTICIPANTS||'|'||LOCATION FROM FACTUALDATA.MEETINGS WHERE SUMMARY='Sprint review'"))
                    Assert.Equal(before + 1, TodaysMeetings())
-                   ' The participant sees it on the clock and in the calendar, opened from the clock.
+                   ' The participant sees it on the clock and in the calendar, opened from the clock;
+                   ' a meeting of "bobby" is not bob's.
+                   Db.Scalar("INSERT INTO FACTUALDATA.MEETINGS (PROJECT,DATETIME,ENDTIME,SUMMARY,CHAIREDBY,PARTICIPANTS,STATUS) VALUES ('Apollo',CURRENT_DATE + TIME '13:00',CURRENT_DATE + TIME '14:00','Of bobby','carol','dave,bobby','SCHEDULED')")
                    Db.LoginAs("bob", "bob-pw", "Apollo")
                    Assert.Equal(before + 1, TodaysMeetings())
                    Dim list As MeetingList = CalendarOf(Date.Today)
                    Dim items = list.CalendarVL1.DayListItems(Date.Today.Day).Cast(Of ListViewItem)
                    Assert.Contains("10:00 AM Sprint review", items.Select(Function(i) i.Text))
+                   Assert.DoesNotContain("01:00 PM Of bobby", items.Select(Function(i) i.Text))
+                   Db.Scalar("DELETE FROM FACTUALDATA.MEETINGS WHERE SUMMARY='Of bobby'")
                    list.Close()
                End Sub)
     End Sub
@@ -102,6 +106,10 @@ Public Class MeetingTests
                    Reply(DialogResult.Yes)
                    list.ctxDelete.PerformClick()
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MEETINGS WHERE MEETINGID=@p0", id))
+                   ' The calendar stays open and no longer lists it.
+                   Assert.False(list.IsDisposed)
+                   Assert.Equal(0, list.CalendarVL1.DayListItems(day.Day).Count)
+                   list.Close()
                End Sub)
     End Sub
 
@@ -121,6 +129,19 @@ Public Class MeetingTests
                    Cursor.Position = New Point(0, 0)
                    WaitFor(Function() day.Size = small)
                    list.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CalendarStartsOnTodayAndKnowsTheTypeOfEachDay()
+        UI.Run(Sub()
+                   Dim c As New ValviTec.Controls.CalendarBRIVONOR
+                   Assert.Equal(Date.Today, c.Value)
+                   ' August 2026 starts on a Saturday, so its 28th sits in the fifth row.
+                   c.Value = New Date(2026, 8, 1)
+                   Dim dayType As Reflection.PropertyInfo = c.GetType.GetProperty("DayType", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                   Assert.Equal(ValviTec.Controls.Enumerators.TypeofDay.CurrentMonth, dayType.GetValue(c, {28}))
+                   Assert.Empty(Messages)
                End Sub)
     End Sub
 

@@ -27,6 +27,9 @@ Public Class QueryTests
                    AddVariable(v, "$ONE", "NUMLIST", "Some numbers")
                    Assert.Equal("NUMLIST|Some numbers", Db.Scalar("SELECT VARIABLEFUNCTION||'|'||VARDES FROM FACTUALDATA.PROJVARS WHERE PROJECT='Apollo' AND VARIABLE='$ONE'"))
                    v.lsvModules.Items("$ONE").Selected = True
+                   Reply(DialogResult.No)
+                   Click(v, "butRemovemdl")
+                   Assert.Equal("Ready sir", newMain.tlstpStatus.Text)
                    Reply(DialogResult.Yes)
                    Click(v, "butRemovemdl")
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJVARS WHERE VARIABLE='$ONE'"))
@@ -74,7 +77,7 @@ Public Class QueryTests
                                    d.txtInput.Text = ltid & vbCrLf & "twelve"
                                    Later(Sub()
                                              Click(d, "OK_Button")
-                                             d.txtInput.Text = ltid & vbCrLf & "0"
+                                             d.txtInput.Text = ltid & vbCrLf & "0" & vbCrLf
                                              Click(d, "OK_Button")
                                          End Sub)
                                    Return
@@ -103,6 +106,13 @@ Public Class QueryTests
                    Dim html As String = IO.File.ReadAllText(file)
                    Assert.Contains("<th>SUMMARY</th><th>TASKSTATUS</th>", html)
                    Assert.Contains("<td>1</td><td>Query me</td><td>ASSIGNED</td>", html)
+                   ' A NULL in a result is shown empty.
+                   q.txtQuery.Text = "SELECT SUMMARY, NULL AS nothing FROM FACTUALDATA.TASKS WHERE TASKID=" & id
+                   q.btnFetchresults.PerformClick()
+                   Assert.Equal("Query me|", String.Join("|", q.lsvResults.Items.Cast(Of ListViewItem).Single.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+                   ' Listed for another project, the window holds that project's variables alone.
+                   q.RefreshContents("Zeus")
+                   Assert.Equal(0, CType(Field(q, "VariableCol"), ICollection).Count)
                    ' The query is not public: a privileged user does not see it.
                    Db.LoginAs("dave", "dave-pw", "Apollo")
                    newMain.QueryToolStripMenuItem.PerformClick()

@@ -66,6 +66,33 @@ Public Class TaskTests
                    Reply(DialogResult.No)
                    t.butMakeentry.PerformClick()
                    Assert.Equal("Write the parser and tests|Review|bob,carol", Db.Scalar("SELECT SUMMARY||'|'||TASKTYPE||'|'||ASSIGNEDTO FROM FACTUALDATA.TASKS WHERE TASKID=@p0", id))
+                   ' Entered as replanned, then only its replanned end changed.
+                   newMain.NewTaskToolStripMenuItem.PerformClick()
+                   t = newMain.MdiChildren.OfType(Of TaskEntry).Last
+                   t.cboModules.SelectedItem = "Core"
+                   t.txtSummary.Text = "Replan the parser"
+                   t.lstAvailableUsers.SelectedItem = "dave"
+                   t.butAdd.PerformClick()
+                   t.txtDetails.Text = "Details"
+                   t.chkReplanned.Checked = True
+                   Reply(DialogResult.No)
+                   t.butMakeentry.PerformClick()
+                   Dim replanned As Integer = CInt(Db.Scalar("SELECT MAX(TASKID) FROM FACTUALDATA.TASKS"))
+                   Assert.Equal(True, Db.Scalar("SELECT REPLANNED FROM FACTUALDATA.TASKS WHERE TASKID=@p0", replanned))
+                   Tree.trvItems.SelectedNode = Node("Core", "assbyme", replanned)
+                   TaskMenu(Tree.tlstpShowtask)
+                   t = newMain.MdiChildren.OfType(Of TaskEntry).Single(Function(f) f.TaskID = replanned)
+                   t.dtpReplannedEnd.Value = Date.Today.AddDays(3)
+                   Reply(DialogResult.No)
+                   t.butMakeentry.PerformClick()
+                   Assert.Equal(Format(Date.Today.AddDays(3), "yyyy-MM-dd"), Db.Scalar("SELECT TO_CHAR(REDATE,'YYYY-MM-DD') FROM FACTUALDATA.TASKS WHERE TASKID=@p0", replanned))
+                   ' A privileged user opening it may not change its replanned dates.
+                   Db.LoginAs("dave", "dave-pw", "Apollo")
+                   Tree.trvItems.SelectedNode = Node("Core", "asstome", replanned)
+                   TaskMenu(Tree.tlstpShowtask)
+                   t = newMain.MdiChildren.OfType(Of TaskEntry).Single(Function(f) f.TaskID = replanned)
+                   Assert.True(t.chkReplanned.Checked)
+                   Assert.False(t.dtpReplannedEnd.Enabled)
                End Sub)
     End Sub
 
@@ -75,9 +102,12 @@ Public Class TaskTests
                    Db.Prepare()
                    Db.LoginAs("alice", "alice-pw", "Apollo")
                    Dim byAlice As Integer = NewTask("Plan the release", "UI", "bob")
+                   Dim ofBobby As Integer = CInt(Db.Scalar("INSERT INTO FACTUALDATA.TASKS(PROJECT,MODULE,ASSIGNEDTO,CREATEDBY,TASKSTATUS,SUMMARY,LTID) VALUES('Apollo','UI','carol,bobby','alice','ASSIGNED','Of bobby',950) RETURNING TASKID"))
                    Db.LoginAs("bob", "bob-pw", "Apollo")
                    Dim byBob As Integer = NewTask("Draw the icons", "UI", "carol")
                    Assert.NotNull(Node("UI", "asstome", byAlice))
+                   Assert.Null(Node("UI", "asstome", ofBobby))
+                   Db.Scalar("DELETE FROM FACTUALDATA.TASKS WHERE TASKID=@p0", ofBobby)
                    Assert.NotNull(Node("UI", "assbyme", byBob))
                    Db.LoginAs("alice", "alice-pw", "Apollo")
                    Assert.NotNull(Node("UI", "assbyme", byAlice))
@@ -190,6 +220,7 @@ Public Class TaskTests
                    Db.Prepare()
                    Db.LoginAs("alice", "alice-pw", "Apollo")
                    Dim id As Integer = NewTask("Remove me", "UI", "bob")
+                   Db.Scalar("UPDATE FACTUALDATA.TASKS SET TASKTYPE=NULL WHERE TASKID=@p0", id)
                    newMain.DeleteSelectedtasksToolStripMenuItem.PerformClick()
                    Dim d As DeletableItems = newMain.MdiChildren.OfType(Of DeletableItems).Last
                    Dim total As Long = CLng(Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.TASKS WHERE PROJECT='Apollo'"))

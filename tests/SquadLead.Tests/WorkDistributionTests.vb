@@ -24,6 +24,9 @@ Public Class WorkDistributionTests
     Public Sub SharesOfTheDayPerMember()
         UI.Run(Sub()
                    Db.Prepare()
+                   ' A task on a weekend that nobody works is reported, whatever row comes first.
+                   Db.Scalar("DELETE FROM FACTUALDATA.TASKS WHERE PROJECT='Apollo'")
+                   AddTask("carol", "2031-03-15", "2031-03-16", "h-16", False)
                    ' The week of Monday 3 March 2031: 56 hours, without and with weekends.
                    AddTask("dave", "2031-03-03", "2031-03-09", "h-56", False)
                    AddTask("carol", "2031-03-03", "2031-03-09", "h-56", True)
@@ -35,7 +38,9 @@ Public Class WorkDistributionTests
                        newMain.butWorkDist.PerformClick()
                        Dim wd As WorkDistribution = newMain.MdiChildren.OfType(Of WorkDistribution).Last
                        Assert.Equal(Format(Date.Today, "MMM-yyyy"), wd.MonthYear1.Date)
+                       Reply(DialogResult.OK)
                        wd.MonthYear1.Date = "Mar-2031"
+                       Assert.Equal("I am not showing a task as the task falls on weekends, but seems, weekend is false for TaskID , 900", Messages.Last)
                        Assert.Equal(140, Percent(wd, "dave", "2031-03-05"))
                        Assert.Equal(0, Percent(wd, "dave", "2031-03-08"))
                        Assert.Equal(100, Percent(wd, "carol", "2031-03-08"))
@@ -45,9 +50,28 @@ Public Class WorkDistributionTests
                        wd.MonthYear1.Date = "Apr-2031"
                        Assert.Equal(100, Percent(wd, "bob", "2031-04-01"))
                        Assert.Equal(0, Percent(wd, "dave", "2031-04-01"))
+                       ' A month the sheet cannot read is refused with its error, not an exception.
+                       Dim sheet As Object = Field(wd, "AC")
+                       sheet.MonthYear = "Foo-2031"
+                       Assert.Equal("4-2031", sheet.MonthYear)
                        wd.Close()
                    Finally
                        Db.Scalar("DELETE FROM FACTUALDATA.TASKS WHERE LTID=900")
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MonthArrowsWorkInAnyCulture()
+        UI.Run(Sub()
+                   Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                   Try
+                       Dim m As New ValviTec.Controls.MonthYear
+                       Click(m, "butRight")
+                       Assert.Equal(Date.Today.AddMonths(1).ToString("MMM-yyyy", Globalization.CultureInfo.InvariantCulture), m.Date)
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
                    End Try
                End Sub)
     End Sub
