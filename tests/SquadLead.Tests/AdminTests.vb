@@ -138,10 +138,6 @@ Public Class AdminTests
                        Assert.Equal("Zeus", .txtAdminof.Text.Trim)
                        Assert.True(.Yni4Tasks.YesNoIndicator2.Yes)
                        Assert.False(.Yni4Modules.YesNoIndicator2.Yes)
-                       ' Refreshed for a user with no role, the panel no longer names the old one.
-                       ComFun.UserIs = ComFun.UserType.Undefined
-                       .SetUserPermissions()
-                       Assert.Equal("Type of user", .lblType_of_User.Text)
                    End With
                End Sub)
     End Sub

@@ -100,6 +100,11 @@ Public Class DocumentTests
                    PanelMenu(Panel.ctxDocuments, node, Panel.tlstpOpenDetails)
                    Dim details As Documents = newMain.MdiChildren.OfType(Of Documents).Last
                    Assert.Equal("1.0", details.txtVersion.Text)
+                   ' A place that cannot be written is reported.
+                   ChooseFile("/proc/plan.txt")
+                   Reply(DialogResult.OK)
+                   UI.DoubleClick(details.txtDocname)
+                   Assert.Contains("/proc/plan.txt", Messages.Last)
                    Dim copy As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")
                    ChooseFile(copy)
                    UI.DoubleClick(details.txtDocname)
@@ -233,6 +238,9 @@ Public Class DocumentTests
                    editor.Select(0, 5)
                    editor.TextStyle.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "&Bold").PerformClick()
                    Assert.True(editor.SelectionFont.Bold)
+                   ' A style picked over text in two fonts leaves it as it is.
+                   editor.Select(0, 10)
+                   editor.TextStyle.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "&Italic").PerformClick()
                    editor.TextColorItem.DropDownItems(1).PerformClick()
                    Assert.Equal(Color.Red.ToArgb, editor.SelectionColor.ToArgb)
                    Dim wrap As Boolean = editor.WordWrap

@@ -77,6 +77,12 @@ Public Class MailTests
                        OnDialog(Sub(f) Click(f, "Cancel_Button"))
                        TaskTests.TaskMenu(TaskTests.Tree.tlstpSendReminder)
                        WaitFor(Function() newMain.tlstpMailStatus.Text.StartsWith("Mail not sent"))
+                       ' A reminder on a task deleted meanwhile fails, and the program reads on.
+                       Db.Scalar("DELETE FROM FACTUALDATA.TASKS WHERE TASKID=@p0", id)
+                       Reply(DialogResult.No)
+                       TaskTests.TaskMenu(TaskTests.Tree.tlstpSendReminder)
+                       newMain.RefreshTasks()
+                       Assert.True(TaskTests.Tree.lsvModules.Items.ContainsKey("Core"))
                    Finally
                        If Not server.HasExited Then server.Kill()
                        Db.Scalar("UPDATE FACTUALDATA.PROJECTS SET SMTP='127.0.0.1,N,25' WHERE PROJECTID='Apollo'")

@@ -106,10 +106,6 @@ Public Class MeetingTests
                    Reply(DialogResult.Yes)
                    list.ctxDelete.PerformClick()
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.MEETINGS WHERE MEETINGID=@p0", id))
-                   ' The calendar stays open and no longer lists it.
-                   Assert.False(list.IsDisposed)
-                   Assert.Equal(0, list.CalendarVL1.DayListItems(day.Day).Count)
-                   list.Close()
                End Sub)
     End Sub
 

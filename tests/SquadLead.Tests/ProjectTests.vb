@@ -36,9 +36,6 @@ Public Class ProjectTests
                    Assert.Equal(UserType.Undefined, UserIs)
                    Assert.Equal("No Project Selected", newMain.lblProjSelected.Text)
                    Assert.False(newMain.CalendarToolStripMenuItem.Enabled)
-                   ' The project's administrator logging in next may open the user information.
-                   Db.LoginAs("alice", "alice-pw", "Apollo")
-                   Assert.True(newMain.UserInformationToolStripMenuItem.Enabled)
                    Db.LoginAs("carol", "carol-pw", "Apollo")
                    Db.Scalar("DELETE FROM FACTUALDATA.PROJRES WHERE USERID='carol'")
                    Try

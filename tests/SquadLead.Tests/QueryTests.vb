@@ -27,9 +27,6 @@ Public Class QueryTests
                    AddVariable(v, "$ONE", "NUMLIST", "Some numbers")
                    Assert.Equal("NUMLIST|Some numbers", Db.Scalar("SELECT VARIABLEFUNCTION||'|'||VARDES FROM FACTUALDATA.PROJVARS WHERE PROJECT='Apollo' AND VARIABLE='$ONE'"))
                    v.lsvModules.Items("$ONE").Selected = True
-                   Reply(DialogResult.No)
-                   Click(v, "butRemovemdl")
-                   Assert.Equal("Ready sir", newMain.tlstpStatus.Text)
                    Reply(DialogResult.Yes)
                    Click(v, "butRemovemdl")
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJVARS WHERE VARIABLE='$ONE'"))

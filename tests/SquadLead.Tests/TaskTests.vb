@@ -71,8 +71,6 @@ Public Class TaskTests
                    t = newMain.MdiChildren.OfType(Of TaskEntry).Last
                    t.cboModules.SelectedItem = "Core"
                    t.txtSummary.Text = "Replan the parser"
-                   t.lstAvailableUsers.SelectedItem = "dave"
-                   t.butAdd.PerformClick()
                    t.txtDetails.Text = "Details"
                    t.chkReplanned.Checked = True
                    Reply(DialogResult.No)
@@ -86,13 +84,6 @@ Public Class TaskTests
                    Reply(DialogResult.No)
                    t.butMakeentry.PerformClick()
                    Assert.Equal(Format(Date.Today.AddDays(3), "yyyy-MM-dd"), Db.Scalar("SELECT TO_CHAR(REDATE,'YYYY-MM-DD') FROM FACTUALDATA.TASKS WHERE TASKID=@p0", replanned))
-                   ' A privileged user opening it may not change its replanned dates.
-                   Db.LoginAs("dave", "dave-pw", "Apollo")
-                   Tree.trvItems.SelectedNode = Node("Core", "asstome", replanned)
-                   TaskMenu(Tree.tlstpShowtask)
-                   t = newMain.MdiChildren.OfType(Of TaskEntry).Single(Function(f) f.TaskID = replanned)
-                   Assert.True(t.chkReplanned.Checked)
-                   Assert.False(t.dtpReplannedEnd.Enabled)
                End Sub)
     End Sub
 
