@@ -36,6 +36,10 @@ Friend Class SquadLeadMain
 #End Region
 
 #Region "Enable_disable"
+    ''' <summary>
+    ''' Does not touch butBackup or UserInformationToolStripMenuItem. Those keep the state left by
+    ''' the previous role.
+    ''' </summary>
     Private Sub AdminPermissions()
         '*** Menu
         NewTaskToolStripMenuItem.Enabled = True
@@ -51,10 +55,8 @@ Friend Class SquadLeadMain
         DocumentTypesToolStripMenuItem.Enabled = True
         ResetPasswordToolStripMenuItem.Enabled = True
         CustomMenuItemsToolStripMenuItem.Enabled = True
-        UserInformationToolStripMenuItem.Enabled = True
         Dockabletoolbar2.Enabled = True
         '*** Toolbar
-        butBackup.Enabled = False
         butChangepwd.Enabled = True
         butDocTypes.Enabled = True
         butgraphs.Enabled = True

@@ -762,7 +762,7 @@ Friend Class TaskEntry
     End Sub
 
     Private Sub chkReplanned_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkReplanned.CheckedChanged
-        If chkReplanned.Checked And chkReplanned.Enabled Then
+        If chkReplanned.Checked Then
             'include replanned details
             dtpReplannedEnd.Enabled = True
             dtpReplannedStart.Enabled = True
