@@ -71,9 +71,6 @@ Class BackupnRestore
                 CMD.CommandText = "DELETE FROM FACTUALDATA." & lstAstables.Items(i) & "_BKP"
                 CMD.Connection = CON
                 CMD.ExecuteNonQuery()
-                ' Each log line is written only after its statement succeeds, so the log shows how
-                ' far a run got.
-                txtLog.Text += "Successfully cleared " & lstAstables.Items(i) & "_bkp" & vbCrLf
                 ' SELECT * copies by column position, so each backup table must keep its live
                 ' table's column order and types.
                 CMD.CommandText = "INSERT INTO FACTUALDATA." & lstAstables.Items(i) & "_BKP SELECT * FROM FACTUALDATA." &
@@ -82,6 +79,9 @@ Class BackupnRestore
                 CMD.ExecuteNonQuery()
                 tr.Commit()
                 tr = Nothing
+                ' Each log line is written only after its table's transaction commits, so the log
+                ' shows how far a run got.
+                txtLog.Text += "Successfully cleared " & lstAstables.Items(i) & "_bkp" & vbCrLf
                 txtLog.Text += "Successfully backedup " & lstAstables.Items(i) + vbCrLf
             Next
             S(StatusMessage.Ready_sir)
@@ -104,13 +104,13 @@ Class BackupnRestore
                 CMD.CommandText = "DELETE FROM FACTUALDATA." & Split(CStr(lstAstables1.Items(i)), "_bkp")(0)
                 CMD.Connection = CON
                 CMD.ExecuteNonQuery()
-                txtLog.Text += "Successfully cleared " & Split(CStr(lstAstables1.Items(i)), "_bkp")(0) & vbCrLf
                 CMD.CommandText = "INSERT INTO FACTUALDATA." & Split(CStr(lstAstables1.Items(i)), "_bkp")(0) &
                                   " SELECT * FROM FACTUALDATA." & lstAstables1.Items(i)
                 CMD.Connection = CON
                 CMD.ExecuteNonQuery()
                 tr.Commit()
                 tr = Nothing
+                txtLog.Text += "Successfully cleared " & Split(CStr(lstAstables1.Items(i)), "_bkp")(0) & vbCrLf
                 txtLog.Text += "Successfully restored " & Split(CStr(lstAstables1.Items(i)), "_bkp")(0) & vbCrLf
             Next
             S(StatusMessage.Ready_sir)

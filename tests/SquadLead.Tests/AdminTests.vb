@@ -119,8 +119,10 @@ Public Class AdminTests
                    ' A restore whose insert fails leaves the live table as it was.
                    Db.Scalar("INSERT INTO FACTUALDATA.PROJECTS_BKP SELECT * FROM FACTUALDATA.PROJECTS_BKP WHERE PROJECTID='Zeus'")
                    Reply(DialogResult.Yes, DialogResult.OK)
+                   Dim logged As String = b.txtLog.Text
                    b.butRestoretables.PerformClick()
                    Assert.Contains("duplicate key", Messages.Last)
+                   Assert.Equal(logged, b.txtLog.Text)
                    Assert.Equal(2L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJECTS"))
                    b.Close()
                End Sub)
