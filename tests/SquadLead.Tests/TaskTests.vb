@@ -10,6 +10,11 @@ Public Class TaskTests
 
     ''' <summary>Tasks > New task, filled in and entered; the notice question is answered No.</summary>
     Friend Shared Function NewTask(ByVal summary As String, ByVal moduleName As String, ByVal ParamArray assignees() As String) As Integer
+        Return Entered(FilledTask(summary, moduleName, assignees))
+    End Function
+
+    ''' <summary>Tasks > New task, filled in but not yet entered.</summary>
+    Friend Shared Function FilledTask(ByVal summary As String, ByVal moduleName As String, ByVal ParamArray assignees() As String) As TaskEntry
         newMain.NewTaskToolStripMenuItem.PerformClick()
         Dim t As TaskEntry = newMain.MdiChildren.OfType(Of TaskEntry).Last
         t.cboModules.SelectedItem = moduleName
@@ -19,6 +24,11 @@ Public Class TaskTests
             t.butAdd.PerformClick()
         Next
         t.txtDetails.Text = "Details of " & summary
+        Return t
+    End Function
+
+    ''' <summary>Make Entry on a new task, the notice question answered No; the new task's id.</summary>
+    Friend Shared Function Entered(ByVal t As TaskEntry) As Integer
         If UserIs <> UserType.PrivilegedUser And UserIs <> UserType.ProjectUser Then Reply(DialogResult.No)
         t.butMakeentry.PerformClick()
         Return CInt(Db.Scalar("SELECT MAX(TASKID) FROM FACTUALDATA.TASKS"))
@@ -67,15 +77,9 @@ Public Class TaskTests
                    t.butMakeentry.PerformClick()
                    Assert.Equal("Write the parser and tests|Review|bob,carol", Db.Scalar("SELECT SUMMARY||'|'||TASKTYPE||'|'||ASSIGNEDTO FROM FACTUALDATA.TASKS WHERE TASKID=@p0", id))
                    ' Entered as replanned, then only its replanned end changed.
-                   newMain.NewTaskToolStripMenuItem.PerformClick()
-                   t = newMain.MdiChildren.OfType(Of TaskEntry).Last
-                   t.cboModules.SelectedItem = "Core"
-                   t.txtSummary.Text = "Replan the parser"
-                   t.txtDetails.Text = "Details"
+                   t = FilledTask("Replan the parser", "Core")
                    t.chkReplanned.Checked = True
-                   Reply(DialogResult.No)
-                   t.butMakeentry.PerformClick()
-                   Dim replanned As Integer = CInt(Db.Scalar("SELECT MAX(TASKID) FROM FACTUALDATA.TASKS"))
+                   Dim replanned As Integer = Entered(t)
                    Assert.Equal(True, Db.Scalar("SELECT REPLANNED FROM FACTUALDATA.TASKS WHERE TASKID=@p0", replanned))
                    Tree.trvItems.SelectedNode = Node("Core", "assbyme", replanned)
                    TaskMenu(Tree.tlstpShowtask)
