@@ -5,13 +5,13 @@ Class Clock
 
     Public Event DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
 
-    Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Clock_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
     ''' <summary>
     ''' Fires every 1000 ms on the UI thread, since SynchronizingObject is this control. The
     ''' background is drawn first to erase the old hands.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
+    Private Sub Timer1_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
         Graph.DrawImage(clockI.BackgroundImage, 0, 0, 91, 91)
         Graph.TranslateTransform(45.5, 45.5)
 
@@ -43,7 +43,7 @@ Class Clock
     ''' The hands only move once this starts the timer. If a resource fails to load, the control
     ''' disposes itself.
     ''' </summary>
-    Friend Sub StartPAinting()
+    Friend Sub StartPainting()
         Try
             MinuteP = My.Resources.minutehand1.ToBitmap()
             HourP = My.Resources.hourhand1.ToBitmap()

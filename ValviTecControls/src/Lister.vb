@@ -9,7 +9,7 @@ Public Class Lister
     End Structure
 
     Public Event DblClick(ByVal sender As Object, ByVal e As EventArgs)
-    Private Drect, NRect As Rectangle
+    Private DayRect, NightRect As Rectangle
     Private HourAngle As New Dictionary(Of Integer, Integer)
     ''' <summary>
     ''' time must be "h:m". A missing colon or a non-numeric part throws here. Hours outside 0 to 24
@@ -45,32 +45,32 @@ Public Class Lister
 
     End Sub
 
-    Private Sub UserControl1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub Lister_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         For i As Integer = 0 To MeetingCollection.Count - 1
-            ' Night meetings, before 6 or from 20 on, go red into NRect. This pass runs before the
+            ' Night meetings, before 6 or from 20 on, go red into NightRect. This pass runs before the
             ' blue daytime pass.
             If MeetingCollection(i).Hours < 6 Or MeetingCollection(i).Hours >= 20 Then
                 ' Each minute adds 0.5°, so a duration of 60 sweeps 30°, one hour on the dial.
-                e.Graphics.FillPie(Brushes.Red, NRect, HourAngle(MeetingCollection(i).Hours) + (MeetingCollection(i).minutes * 0.5), MeetingCollection(i).Duration * 0.5)
+                e.Graphics.FillPie(Brushes.Red, NightRect, HourAngle(MeetingCollection(i).Hours) + (MeetingCollection(i).minutes * 0.5), MeetingCollection(i).Duration * 0.5)
             End If
         Next
         For i As Integer = 0 To MeetingCollection.Count - 1
             If MeetingCollection(i).Hours >= 6 And MeetingCollection(i).Hours < 20 Then
-                e.Graphics.FillPie(Brushes.Blue, Drect, HourAngle(MeetingCollection(i).Hours) + (MeetingCollection(i).minutes * 0.5), MeetingCollection(i).Duration * 0.5)
+                e.Graphics.FillPie(Brushes.Blue, DayRect, HourAngle(MeetingCollection(i).Hours) + (MeetingCollection(i).minutes * 0.5), MeetingCollection(i).Duration * 0.5)
             End If
         Next
 
     End Sub
 
-    Private Sub UserControl1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Lister_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Day meetings fill the ring around the clock out to the edge; night ones a ring a little
         ' inside it, so an evening meeting does not hide a morning one at the same position.
-        Drect = ClientRectangle
-        NRect = Rectangle.Inflate(ClientRectangle, -8, -8)
+        DayRect = ClientRectangle
+        NightRect = Rectangle.Inflate(ClientRectangle, -8, -8)
     End Sub
     Public Sub DrawClock()
 
-        Clock1.StartPAinting()
+        Clock1.StartPainting()
     End Sub
 
     Private Sub Clock1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Clock1.DoubleClick
