@@ -43,10 +43,10 @@ Partial Public Class AllocationSheet
         MonthYear = (DateTime.Now.Month & "-" & DateTime.Now.Year)
     End Sub
     Private Sub lbl_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        RaiseEvent ResourceNameClick(CType(sender, Object).text)
+        RaiseEvent ResourceNameClick(sender.Text)
     End Sub
     Private Sub lbl_DblClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        RaiseEvent ResourceNameDblClick(CType(sender, Object).text)
+        RaiseEvent ResourceNameDblClick(sender.Text)
     End Sub
     Property MonthYear() As String
         Get

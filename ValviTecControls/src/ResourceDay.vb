@@ -20,7 +20,7 @@ Friend Class ResourceDay
 
     Public InnerDate As DateTime
     Public Resource As String
-    Private _TASKI As New List(Of TaskInfo)
+    Private _tasks As New List(Of TaskInfo)
     Public Property DayMode() As common.ViewMode
         Get
             Return _dayMode
@@ -34,7 +34,7 @@ Friend Class ResourceDay
     ''' </summary>
     Public ReadOnly Property Tasks() As List(Of TaskInfo)
         Get
-            Return _TASKI
+            Return _tasks
         End Get
     End Property
     Public Property PercentageOccupied() As Integer
@@ -102,14 +102,14 @@ Friend Class ResourceDay
         Dim frm As New ShowTasks
 
         ' Items(i) matches task i only because the list view on the new form starts empty.
-        For i = 0 To _TASKI.Count - 1
+        For i = 0 To _tasks.Count - 1
             With frm.ListView1
-                .Items.Add(_TASKI(i).LTID)
+                .Items.Add(_tasks(i).LTID)
                 ' Subitems follow column order: Module, Summary, Hours, Status.
-                .Items(i).SubItems.Add(_TASKI(i).MODLE)
-                .Items(i).SubItems.Add(_TASKI(i).SUMMARY)
-                .Items(i).SubItems.Add(_TASKI(i).Hours)
-                .Items(i).SubItems.Add(_TASKI(i).STATUS)
+                .Items(i).SubItems.Add(_tasks(i).MODLE)
+                .Items(i).SubItems.Add(_tasks(i).SUMMARY)
+                .Items(i).SubItems.Add(_tasks(i).Hours)
+                .Items(i).SubItems.Add(_tasks(i).STATUS)
             End With
 
         Next

@@ -1,10 +1,10 @@
 Public Module common
 
+    ''' <summary>
+    ''' Calendar view granularities; ResourceDay keeps one in its DayMode property.
+    ''' </summary>
     Public Enum ViewMode
         Daily
-        ''' <summary>
-        ''' Calendar view granularities; ResourceDay keeps one in its DayMode property.
-        ''' </summary>
         Weekly
         Monthly
     End Enum
