@@ -392,10 +392,10 @@ Public Class CalendarBRIVONOR
 
         ' This runs the rebuild directly, so day numbers, types and weekend marks are set before
         ' today is selected, as setting Value raises no month change within the shown month.
-        YearMonth1_ValueChanged()
+        MonthYear1_ValueChanged()
         Value = Date.Now
     End Sub
-    Private Sub YearMonth1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MonthYear1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
 
@@ -434,7 +434,7 @@ Public Class CalendarBRIVONOR
         End If
     End Sub
 
-    Private Sub YearMonth1_ValueChanged() Handles MonthYear1.MonthChanged, MonthYear1.YearChanged
+    Private Sub MonthYear1_ValueChanged() Handles MonthYear1.MonthChanged, MonthYear1.YearChanged
         ' dayBCol is empty until the constructor has added all 42 boxes, so the rebuild is skipped
         ' until then.
         If INITLOAD = True Then Exit Sub
@@ -550,7 +550,7 @@ Public Class CalendarBRIVONOR
         If e.KeyCode = Keys.Right Then
             If sender.Day = CurMdays Then
                 sender.Selected = False
-                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate("01-" & Me.MonthYear1.Date).AddMonths(1), "MMM-yyyy")
                 ' This relies on the MonthYear1.Date assignment having rebuilt the grid, so
                 ' StartDay already refers to the new month. The same holds after every month
                 ' change in this handler.
@@ -567,7 +567,7 @@ Public Class CalendarBRIVONOR
         ElseIf e.KeyCode = Keys.Left Then
             If sender.Day = 1 Then
                 sender.Selected = False
-                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(-1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate("01-" & Me.MonthYear1.Date).AddMonths(-1), "MMM-yyyy")
                 dayBCol(StartDay + CurMdays - 1).Selected = True
                 CurrentSelected = StartDay + CurMdays - 1
 
@@ -585,7 +585,7 @@ Public Class CalendarBRIVONOR
                 ' after switching, so the same date stays selected.
                 If dayBCol(sender.Index - 7).DayType = Enumerators.TypeofDay.PrevMonth Then
                     Dim absday As Integer = dayBCol(sender.Index - 7).Day
-                    Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(-1), "MMM-yyyy")
+                    Me.MonthYear1.Date = Format(CDate("01-" & Me.MonthYear1.Date).AddMonths(-1), "MMM-yyyy")
                     dayBCol(StartDay + absday - 1).Selected = True
                     CurrentSelected = StartDay + absday - 1
 
@@ -600,7 +600,7 @@ Public Class CalendarBRIVONOR
                 curD = sender.Day
                 iX = sender.Index
                 sender.Selected = False
-                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(-1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate("01-" & Me.MonthYear1.Date).AddMonths(-1), "MMM-yyyy")
                 ' Year and Month are read after the change, so they give the previous month. For
                 ' example, 3 March moves to 28 + 3 - 7 = 24 February in a non-leap year.
                 Dim mdaysInMonth As Integer = DateTime.DaysInMonth(Year, Month)
@@ -614,7 +614,7 @@ Public Class CalendarBRIVONOR
                 sender.Selected = False
                 If dayBCol(sender.Index + 7).DayType = Enumerators.TypeofDay.NextMonth Then
                     Dim absDay As Integer = dayBCol(sender.Index + 7).Day
-                    Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(1), "MMM-yyyy")
+                    Me.MonthYear1.Date = Format(CDate("01-" & Me.MonthYear1.Date).AddMonths(1), "MMM-yyyy")
                     dayBCol(StartDay + absDay - 1).Selected = True
                     CurrentSelected = StartDay + absDay - 1
                 Else
@@ -628,7 +628,7 @@ Public Class CalendarBRIVONOR
                 ' next month.
                 iE = CurMdays
                 sender.Selected = False
-                Me.MonthYear1.Date = Format(CDate(Format("01-" & Me.MonthYear1.Date, "")).AddMonths(+1), "MMM-yyyy")
+                Me.MonthYear1.Date = Format(CDate("01-" & Me.MonthYear1.Date).AddMonths(+1), "MMM-yyyy")
                 nextD = 7 - (iE - nextD)
                 dayBCol(StartDay + nextD - 1).Selected = True
                 CurrentSelected = StartDay + nextD - 1

@@ -259,7 +259,7 @@ Class Daybox
     Private Sub Daybox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMakebig.CheckedChanged
+    Private Sub chkMakebig_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMakebig.CheckedChanged
         If chkMakebig.Checked Then
             ' This needs a Parent, and the cell takes the parent's size until it is unchecked.
             Me.Size = Me.Parent.Size
