@@ -285,12 +285,12 @@ Friend Class SquadLeadMain
 
     Private Sub butView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butView.Click
         For Each xfrm As Form In Me.MdiChildren
-            If TypeOf xfrm Is T783C Then
+            If TypeOf xfrm Is ViewTasks Then
                 xfrm.Activate()
                 Exit Sub
             End If
         Next
-        Dim NewChild As New T783C
+        Dim NewChild As New ViewTasks
         NewChild.MdiParent = Me
         NewChild.RefreshContents(Selected_project)
         NewChild.Show()
@@ -493,7 +493,7 @@ Friend Class SquadLeadMain
 
     ''' <summary>
     ''' Applies the newly selected project. It sets UserIs, mail settings and control states,
-    ''' reloads the lists and custom labels, and refreshes an open T783C window. Any database
+    ''' reloads the lists and custom labels, and refreshes an open ViewTasks window. Any database
     ''' error goes to DE, and the steps after the failing one are skipped.
     ''' </summary>
     Private Sub ProjectChanged()
@@ -607,11 +607,11 @@ Friend Class SquadLeadMain
             CheckBasedonFeature()
 
             LoadCustomValues()
-            ' Only one T783C child can exist, because butView_Click reuses an open one. That
+            ' Only one ViewTasks child can exist, because butView_Click reuses an open one. That
             ' is why the loop stops at the first match.
             For Each xFrm As Form In Me.MdiChildren
-                If TypeOf xFrm Is T783C Then
-                    CType(xFrm, T783C).RefreshContents(Selected_project)
+                If TypeOf xFrm Is ViewTasks Then
+                    CType(xFrm, ViewTasks).RefreshContents(Selected_project)
                     Exit For
                 End If
             Next

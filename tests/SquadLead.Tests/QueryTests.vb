@@ -53,7 +53,7 @@ Public Class QueryTests
                    AddVariable(v, "$ME", "CURUSER", "Me")
                    v.Close()
                    newMain.QueryToolStripMenuItem.PerformClick()
-                   Dim q As T783C = newMain.MdiChildren.OfType(Of T783C).Single
+                   Dim q As ViewTasks = newMain.MdiChildren.OfType(Of ViewTasks).Single
                    q.txtQueryname.Text = "Open tasks"
                    q.txtQuery.Text = "SELECT SUMMARY, TASKSTATUS FROM FACTUALDATA.TASKS WHERE PROJECT='Apollo' AND TASKSTATUS IN ($STAT) " &
                                      "AND LTID IN ($IDS) AND PSDATE <= $DAY AND LASTUPTTIME < $TS AND CREATEDBY='$ME'"
@@ -113,7 +113,7 @@ Public Class QueryTests
                    ' The query is not public: a privileged user does not see it.
                    Db.LoginAs("dave", "dave-pw", "Apollo")
                    newMain.QueryToolStripMenuItem.PerformClick()
-                   Assert.False(newMain.MdiChildren.OfType(Of T783C).Single.lstQueries.Items.Contains("Open tasks"))
+                   Assert.False(newMain.MdiChildren.OfType(Of ViewTasks).Single.lstQueries.Items.Contains("Open tasks"))
                End Sub)
     End Sub
 

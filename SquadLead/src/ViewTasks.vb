@@ -1,8 +1,8 @@
-Friend Class T783C
+Friend Class ViewTasks
     Friend Project As String
     Private VariableCol As New List(Of Vars)
 
-    Private Sub Report_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ViewTasks_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
     Private Sub GetQueries()
         Try

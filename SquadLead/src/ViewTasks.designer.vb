@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class T783C
+Partial Class ViewTasks
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -19,7 +19,7 @@ Partial Class T783C
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(T783C))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ViewTasks))
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Panel6 = New System.Windows.Forms.Panel
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer
@@ -295,14 +295,14 @@ Partial Class T783C
         Me.SplitContainer1.SplitterDistance = 368
         Me.SplitContainer1.TabIndex = 57
         '
-        'T783C
+        'ViewTasks
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(828, 607)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Name = "T783C"
+        Me.Name = "ViewTasks"
         Me.Text = "View Report"
         Me.Panel1.ResumeLayout(False)
         Me.Panel6.ResumeLayout(False)
