@@ -1,6 +1,6 @@
 Option Explicit On
 Imports Npgsql
-Imports EncryptorVJ
+Imports ValviTec.Libraries
 Friend Class TaskEntry
     ''' <summary>
     ''' Must be set before the form loads, because Load branches on it.
