@@ -30,7 +30,7 @@ Class BackupnRestore
             DE(ex)
         End Try
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAdd1.Click
+    Private Sub butAdd1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAdd1.Click
         Try
             If lstAvtables1.SelectedItems Is Nothing Then Exit Sub
             Dim i As Integer

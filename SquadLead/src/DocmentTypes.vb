@@ -132,7 +132,7 @@ Class DocmentTypes
 
     End Sub
 
-    Private Sub CustomText_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub DocumentTypes_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         On Error Resume Next
         ' Point rounds the Double halves, e.g. (400 / 2) - (325 / 2) = 37.5, which becomes 38.
         pnlDocs.Location = New Point(Me.Width / 2 - pnlDocs.Width / 2, Me.Height / 2 - pnlDocs.Height / 2)

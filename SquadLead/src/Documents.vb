@@ -185,7 +185,7 @@ Friend Class Documents
     ''' <summary>
     ''' Double-clicking the name saves the stored copy to disk.
     ''' </summary>
-    Private Sub btDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDocname.DoubleClick
+    Private Sub txtDocname_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDocname.DoubleClick
         With Me.sfdDocs
             .InitialDirectory = DocumentLocation
             .Title = "Select location to download"
@@ -305,7 +305,7 @@ Friend Class Documents
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         ' An empty name means there is nothing stored to download.
         If Me.txtDocname.Text = "" Then Exit Sub
-        btDownload_Click(sender, e)
+        txtDocname_DoubleClick(sender, e)
     End Sub
 
     Private Sub PictureBox1_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseHover

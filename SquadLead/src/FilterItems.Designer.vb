@@ -307,12 +307,12 @@ Partial Class FilterItems
         Me.ctxShowFromRes.Size = New System.Drawing.Size(98, 22)
         Me.ctxShowFromRes.Text = "Show &task"
         '
-        'BugControl
+        'FilterItems
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.tabMain)
-        Me.Name = "BugControl"
+        Me.Name = "FilterItems"
         Me.Size = New System.Drawing.Size(250, 402)
         Me.SplitContainer1.Panel1.ResumeLayout(False)
         Me.SplitContainer1.Panel2.ResumeLayout(False)

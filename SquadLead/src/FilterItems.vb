@@ -505,7 +505,7 @@ Friend Class FilterItems
     Private Sub tlstpShowtask_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tlstpShowtask.Click
         trvItems_DoubleClick(sender, e)
     End Sub
-    Private Sub BugControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FilterItems_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ImgL.Images.Add("xyzdefault", Me.imglItems.Images.Item(0))
     End Sub
     Private Sub tlstpNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tlstpNew.Click

@@ -62,7 +62,7 @@ Partial Class FontSettings
         Me.chkCalPop.Text = "&Calendar pop"
         Me.chkCalPop.UseVisualStyleBackColor = True
         '
-        'MySettings
+        'FontSettings
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -73,7 +73,7 @@ Partial Class FontSettings
         Me.Controls.Add(Me.butRichFont)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.KeyPreview = True
-        Me.Name = "MySettings"
+        Me.Name = "FontSettings"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "MySettings"
         Me.ResumeLayout(False)

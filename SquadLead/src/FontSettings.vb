@@ -22,14 +22,14 @@ Friend Class FontSettings
     ''' <summary>
     ''' KeyPreview lets Escape arrive here even while a button has focus.
     ''' </summary>
-    Private Sub MySettings_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub FontSettings_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
 
     End Sub
 
-    Private Sub MySettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FontSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         butRichFont.Font = My.MySettings.Default.RichFont
 

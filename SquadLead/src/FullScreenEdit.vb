@@ -26,7 +26,7 @@ Friend Class FullScreenEdit
         Me.Close()
     End Sub
 
-    Private Sub Expander_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FullScreenEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 End Class

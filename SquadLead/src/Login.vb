@@ -149,7 +149,7 @@ Partial Friend Class Login
         End Try
     End Sub
 
-    Private Sub txtConfiguredb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetupdb.Click
+    Private Sub btnSetupdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetupdb.Click
         Dim cmds() As String
         Dim i As Integer = 0
         Dim j As Integer = 0

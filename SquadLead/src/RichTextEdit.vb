@@ -143,7 +143,7 @@ Friend Class RichTextEdit
             Else
                 it = New ToolStripMenuItem("Others")
             End If
-            AddHandler it.Click, AddressOf ClickedColor1
+            AddHandler it.Click, AddressOf ClickedBackColor
             TextBackColor.DropDownItems.Add(it)
         Next
         it = New ToolStripMenuItem("&Date and time")
@@ -259,7 +259,7 @@ Friend Class RichTextEdit
             End If
         End If
     End Sub
-    Private Sub ClickedColor1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClickedBackColor(ByVal sender As Object, ByVal e As EventArgs)
         Dim iColor As Integer
         If TextBackColor.DropDownItems.Contains(DirectCast(sender, ToolStripMenuItem)) Then
             iColor = TextBackColor.DropDownItems.IndexOf(DirectCast(sender, ToolStripMenuItem))
@@ -330,14 +330,14 @@ Friend Class RichTextEdit
             SelectionBullet = True
         End If
     End Sub
-    Private Sub DBRichTextbox_GotFocus(
+    Private Sub RichTextEdit_GotFocus(
     ByVal sender As Object,
     ByVal e As System.EventArgs) Handles Me.GotFocus
         If EnableShadow Then
             ShadowControl.Hide()
         End If
     End Sub
-    Private Sub DBRichTextbox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub RichTextEdit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Any error in this handler is skipped and execution continues with the next statement.
         On Error Resume Next
         ' The Ctrl branch is tested first, so Ctrl+Shift+Tab lands there. The next branch is
@@ -407,7 +407,7 @@ Friend Class RichTextEdit
     Private Sub UndoItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UndoItem.Click
         If CanUndo Then Undo()
     End Sub
-    Private Sub DBRichTextbox_LostFocus(
+    Private Sub RichTextEdit_LostFocus(
      ByVal sender As Object,
      ByVal e As System.EventArgs) Handles Me.LostFocus
         ' The hint reappears only when the box is left empty.
@@ -417,7 +417,7 @@ Friend Class RichTextEdit
             ShadowControl.Hide()
         End If
     End Sub
-    Private Sub DBRichTextbox_SelectionChanged(
+    Private Sub RichTextEdit_SelectionChanged(
      ByVal sender As Object,
      ByVal e As System.EventArgs) Handles Me.SelectionChanged
     End Sub
@@ -455,7 +455,7 @@ Friend Class RichTextEdit
     Private Sub ShadowControl_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles ShadowControl.GotFocus
         Focus()
     End Sub
-    Private Sub DBRichTextbox_TextChanged(
+    Private Sub RichTextEdit_TextChanged(
     ByVal sender As Object,
     ByVal e As System.EventArgs) Handles Me.TextChanged
         ' The hint shows only when the box does not have the focus, the text is empty and the hint

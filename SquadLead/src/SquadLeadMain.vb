@@ -936,7 +936,7 @@ Friend Class SquadLeadMain
         newChild.WindowState = FormWindowState.Maximized
     End Sub
 
-    Private Sub ToolStripButton1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butWorkDist.Click
+    Private Sub butWorkDist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butWorkDist.Click
 
         Dim newchild As New WorkDistribution
         ' The month has no leading zero. Month 3 gives text starting "3-" followed by the

@@ -801,7 +801,7 @@ Friend Class TaskEntry
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboProg.SelectedIndexChanged
+    Private Sub cboProg_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboProg.SelectedIndexChanged
         If INITLOAD Then Exit Sub
         PRG_C = True : butMakeentry.Enabled = True
     End Sub

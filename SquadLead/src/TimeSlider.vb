@@ -80,14 +80,14 @@ Friend Class TimeSlider
     ''' are passed on here.
     ''' </summary>
     Private Sub TrackBar1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TrackBar1.KeyDown
-        SlideClock_KeyDown(sender, e)
+        TimeSlider_KeyDown(sender, e)
     End Sub
 
     Private Sub TrackBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar1.ValueChanged
         lblVal.Text = Time
     End Sub
 
-    Private Sub SlideClock_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub TimeSlider_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter Then
             Me.DialogResult = DialogResult.OK
             Me.Close()
@@ -109,7 +109,7 @@ Friend Class TimeSlider
         Me.Close()
     End Sub
 
-    Private Sub TrackBar1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackBar1.MouseMove
+    Private Sub TrackBar1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackBar1.MouseMove
         If e.Button = MouseButtons.Left Then
             ' While the left button drags, the label follows 15 px above the pointer.
             lblVal.Location = New Point(e.X, e.Y - 15)

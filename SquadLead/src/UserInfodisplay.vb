@@ -112,7 +112,7 @@ Friend Class UserInfodisplay
         End If
     End Sub
 
-    Private Sub SettingControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub UserInfodisplay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     Private Sub LoadDetails()

@@ -27,7 +27,7 @@ Friend Class Variables
         CMD.Parameters.Add(prm)
     End Sub
 
-    Private Sub frmModule_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Variables_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Retrieve variables associated with this project.
         Try
             Dim sqlStr As String
@@ -56,7 +56,7 @@ Friend Class Variables
 
     End Sub
 
-    Private Sub Modules_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Variables_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         On Error Resume Next
         ' Centres the panel; for example, a width of 446 and a panel of 416 give x = 15. Errors
         ' during resize are ignored.
