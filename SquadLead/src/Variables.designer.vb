@@ -24,16 +24,16 @@ Partial Class Variables
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Variables))
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.lsvModules = New System.Windows.Forms.ListView
+        Me.lsvVariables = New System.Windows.Forms.ListView
         Me.colHVariable = New System.Windows.Forms.ColumnHeader
         Me.colHFunction = New System.Windows.Forms.ColumnHeader
         Me.colHDesc = New System.Windows.Forms.ColumnHeader
         Me.lblType = New System.Windows.Forms.Label
-        Me.lblModules = New System.Windows.Forms.Label
-        Me.butRemovemdl = New System.Windows.Forms.Button
-        Me.txtNewmodule = New SquadLead.DBTextbox
-        Me.butAddmodule = New System.Windows.Forms.Button
-        Me.lblNewmodule = New System.Windows.Forms.Label
+        Me.lblVariables = New System.Windows.Forms.Label
+        Me.butRemoveVariable = New System.Windows.Forms.Button
+        Me.txtNewVariable = New SquadLead.DBTextbox
+        Me.butAddVariable = New System.Windows.Forms.Button
+        Me.lblNewVariable = New System.Windows.Forms.Label
         Me.cboType = New System.Windows.Forms.ComboBox
         Me.txtDescription = New SquadLead.DBTextbox
         Me.lblDescription = New System.Windows.Forms.Label
@@ -46,13 +46,13 @@ Partial Class Variables
         'Panel1
         '
         Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel1.Controls.Add(Me.lsvModules)
+        Me.Panel1.Controls.Add(Me.lsvVariables)
         Me.Panel1.Controls.Add(Me.lblType)
-        Me.Panel1.Controls.Add(Me.lblModules)
-        Me.Panel1.Controls.Add(Me.butRemovemdl)
-        Me.Panel1.Controls.Add(Me.txtNewmodule)
-        Me.Panel1.Controls.Add(Me.butAddmodule)
-        Me.Panel1.Controls.Add(Me.lblNewmodule)
+        Me.Panel1.Controls.Add(Me.lblVariables)
+        Me.Panel1.Controls.Add(Me.butRemoveVariable)
+        Me.Panel1.Controls.Add(Me.txtNewVariable)
+        Me.Panel1.Controls.Add(Me.butAddVariable)
+        Me.Panel1.Controls.Add(Me.lblNewVariable)
         Me.Panel1.Controls.Add(Me.cboType)
         Me.Panel1.Controls.Add(Me.txtDescription)
         Me.Panel1.Controls.Add(Me.lblDescription)
@@ -61,17 +61,17 @@ Partial Class Variables
         Me.Panel1.Size = New System.Drawing.Size(416, 324)
         Me.Panel1.TabIndex = 61
         '
-        'lsvModules
+        'lsvVariables
         '
-        Me.lsvModules.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colHVariable, Me.colHFunction, Me.colHDesc})
-        Me.lsvModules.FullRowSelect = True
-        Me.lsvModules.GridLines = True
-        Me.lsvModules.Location = New System.Drawing.Point(3, 20)
-        Me.lsvModules.Name = "lsvModules"
-        Me.lsvModules.Size = New System.Drawing.Size(413, 203)
-        Me.lsvModules.TabIndex = 1
-        Me.lsvModules.UseCompatibleStateImageBehavior = False
-        Me.lsvModules.View = System.Windows.Forms.View.Details
+        Me.lsvVariables.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colHVariable, Me.colHFunction, Me.colHDesc})
+        Me.lsvVariables.FullRowSelect = True
+        Me.lsvVariables.GridLines = True
+        Me.lsvVariables.Location = New System.Drawing.Point(3, 20)
+        Me.lsvVariables.Name = "lsvVariables"
+        Me.lsvVariables.Size = New System.Drawing.Size(413, 203)
+        Me.lsvVariables.TabIndex = 1
+        Me.lsvVariables.UseCompatibleStateImageBehavior = False
+        Me.lsvVariables.View = System.Windows.Forms.View.Details
         '
         'colHVariable
         '
@@ -97,53 +97,53 @@ Partial Class Variables
         Me.lblType.TabIndex = 6
         Me.lblType.Text = "&Function"
         '
-        'lblModules
+        'lblVariables
         '
-        Me.lblModules.AutoSize = True
-        Me.lblModules.Location = New System.Drawing.Point(0, 4)
-        Me.lblModules.Name = "lblModules"
-        Me.lblModules.Size = New System.Drawing.Size(50, 13)
-        Me.lblModules.TabIndex = 0
-        Me.lblModules.Text = "&Variables"
+        Me.lblVariables.AutoSize = True
+        Me.lblVariables.Location = New System.Drawing.Point(0, 4)
+        Me.lblVariables.Name = "lblVariables"
+        Me.lblVariables.Size = New System.Drawing.Size(50, 13)
+        Me.lblVariables.TabIndex = 0
+        Me.lblVariables.Text = "&Variables"
         '
-        'butRemovemdl
+        'butRemoveVariable
         '
-        Me.butRemovemdl.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.butRemovemdl.Location = New System.Drawing.Point(272, 288)
-        Me.butRemovemdl.Name = "butRemovemdl"
-        Me.butRemovemdl.Size = New System.Drawing.Size(133, 27)
-        Me.butRemovemdl.TabIndex = 9
-        Me.butRemovemdl.Text = "&Remove variable"
-        Me.butRemovemdl.UseVisualStyleBackColor = True
+        Me.butRemoveVariable.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.butRemoveVariable.Location = New System.Drawing.Point(272, 288)
+        Me.butRemoveVariable.Name = "butRemoveVariable"
+        Me.butRemoveVariable.Size = New System.Drawing.Size(133, 27)
+        Me.butRemoveVariable.TabIndex = 9
+        Me.butRemoveVariable.Text = "&Remove variable"
+        Me.butRemoveVariable.UseVisualStyleBackColor = True
         '
-        'txtNewmodule
+        'txtNewVariable
         '
-        Me.txtNewmodule.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!)
-        Me.txtNewmodule.Location = New System.Drawing.Point(3, 253)
-        Me.txtNewmodule.MaxLength = 12
-        Me.txtNewmodule.Name = "txtNewmodule"
-        Me.txtNewmodule.Size = New System.Drawing.Size(100, 21)
-        Me.txtNewmodule.TabIndex = 3
-        Me.txtNewmodule.TextAsIs = ""
+        Me.txtNewVariable.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!)
+        Me.txtNewVariable.Location = New System.Drawing.Point(3, 253)
+        Me.txtNewVariable.MaxLength = 12
+        Me.txtNewVariable.Name = "txtNewVariable"
+        Me.txtNewVariable.Size = New System.Drawing.Size(100, 21)
+        Me.txtNewVariable.TabIndex = 3
+        Me.txtNewVariable.TextAsIs = ""
         '
-        'butAddmodule
+        'butAddVariable
         '
-        Me.butAddmodule.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.butAddmodule.Location = New System.Drawing.Point(119, 288)
-        Me.butAddmodule.Name = "butAddmodule"
-        Me.butAddmodule.Size = New System.Drawing.Size(133, 27)
-        Me.butAddmodule.TabIndex = 8
-        Me.butAddmodule.Text = "&Add variable"
-        Me.butAddmodule.UseVisualStyleBackColor = True
+        Me.butAddVariable.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.butAddVariable.Location = New System.Drawing.Point(119, 288)
+        Me.butAddVariable.Name = "butAddVariable"
+        Me.butAddVariable.Size = New System.Drawing.Size(133, 27)
+        Me.butAddVariable.TabIndex = 8
+        Me.butAddVariable.Text = "&Add variable"
+        Me.butAddVariable.UseVisualStyleBackColor = True
         '
-        'lblNewmodule
+        'lblNewVariable
         '
-        Me.lblNewmodule.AutoSize = True
-        Me.lblNewmodule.Location = New System.Drawing.Point(3, 237)
-        Me.lblNewmodule.Name = "lblNewmodule"
-        Me.lblNewmodule.Size = New System.Drawing.Size(70, 13)
-        Me.lblNewmodule.TabIndex = 2
-        Me.lblNewmodule.Text = "&New Variable"
+        Me.lblNewVariable.AutoSize = True
+        Me.lblNewVariable.Location = New System.Drawing.Point(3, 237)
+        Me.lblNewVariable.Name = "lblNewVariable"
+        Me.lblNewVariable.Size = New System.Drawing.Size(70, 13)
+        Me.lblNewVariable.TabIndex = 2
+        Me.lblNewVariable.Text = "&New Variable"
         '
         'cboType
         '
@@ -207,13 +207,13 @@ Partial Class Variables
 
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents lsvModules As System.Windows.Forms.ListView
+    Friend WithEvents lsvVariables As System.Windows.Forms.ListView
     Friend WithEvents lblType As System.Windows.Forms.Label
-    Friend WithEvents lblModules As System.Windows.Forms.Label
-    Friend WithEvents butRemovemdl As System.Windows.Forms.Button
-    Friend WithEvents txtNewmodule As SquadLead.DBTextbox
-    Friend WithEvents butAddmodule As System.Windows.Forms.Button
-    Friend WithEvents lblNewmodule As System.Windows.Forms.Label
+    Friend WithEvents lblVariables As System.Windows.Forms.Label
+    Friend WithEvents butRemoveVariable As System.Windows.Forms.Button
+    Friend WithEvents txtNewVariable As SquadLead.DBTextbox
+    Friend WithEvents butAddVariable As System.Windows.Forms.Button
+    Friend WithEvents lblNewVariable As System.Windows.Forms.Label
     Friend WithEvents cboType As System.Windows.Forms.ComboBox
     Friend WithEvents txtDescription As SquadLead.DBTextbox
     Friend WithEvents lblDescription As System.Windows.Forms.Label

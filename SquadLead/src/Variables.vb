@@ -42,9 +42,9 @@ Friend Class Variables
             While RDR.Read = True
                 ' The variable name is both the text and the key, so the next two lines find the
                 ' row by name; sub-items must follow column order: function, then description.
-                lsvModules.Items.Add(CStr(RDR(0)), CStr(RDR(0)), 0)
-                lsvModules.Items.Item(RDR(0).ToString).SubItems.Add(RDR(1))
-                lsvModules.Items.Item(RDR(0).ToString).SubItems.Add(RDR(2))
+                lsvVariables.Items.Add(CStr(RDR(0)), CStr(RDR(0)), 0)
+                lsvVariables.Items.Item(RDR(0).ToString).SubItems.Add(RDR(1))
+                lsvVariables.Items.Item(RDR(0).ToString).SubItems.Add(RDR(2))
             End While
             RDR.Close()
             RDR.Dispose()
@@ -66,9 +66,9 @@ Friend Class Variables
     Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
     End Sub
 
-    Private Sub butRemovemdl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRemovemdl.Click
+    Private Sub butRemoveVariable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRemoveVariable.Click
         Try
-            If lsvModules.SelectedItems.Count = 0 Then Exit Sub
+            If lsvVariables.SelectedItems.Count = 0 Then Exit Sub
             S(StatusMessage.Deleting_variable)
             Dim sqlStr As String = "DELETE FROM FACTUALDATA.PROJVARS WHERE PROJECT=@project AND VARIABLE=@variable"
             ' Nothing is deleted until the user confirms.
@@ -77,13 +77,13 @@ Friend Class Variables
             CMD.Connection = CON
             CMD.Parameters.Clear()
             AddParam("@project", Project)
-            AddParam("@variable", lsvModules.SelectedItems(0).Text)
+            AddParam("@variable", lsvVariables.SelectedItems(0).Text)
             CMD.ExecuteNonQuery()
             CMD.Parameters.Clear()
             ' The row leaves the list only after the delete succeeded; a failure leaves the list
             ' unchanged.
-            lsvModules.Items.RemoveAt(lsvModules.SelectedItems(0).Index)
-            If lsvModules.Items.Count > 0 Then lsvModules.Items(0).Selected = True
+            lsvVariables.Items.RemoveAt(lsvVariables.SelectedItems(0).Index)
+            If lsvVariables.Items.Count > 0 Then lsvVariables.Items(0).Selected = True
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
             DE(ex)
@@ -97,10 +97,10 @@ Friend Class Variables
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub butAddmodule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAddmodule.Click
+    Private Sub butAddVariable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAddVariable.Click
         Try
             ' Or evaluates all three checks, not just up to the first empty one.
-            If EY(txtNewmodule) Or EY(txtDescription) Or EY(cboType) Then Exit Sub
+            If EY(txtNewVariable) Or EY(txtDescription) Or EY(cboType) Then Exit Sub
             S(StatusMessage.Adding_new_variable)
             ' With no column list, values must follow the table's column order: project, variable,
             ' function, description.
@@ -109,20 +109,20 @@ Friend Class Variables
             CMD.Connection = CON
             CMD.Parameters.Clear()
             AddParam("@project", Project)
-            AddParam("@variable", txtNewmodule.Text.Trim)
+            AddParam("@variable", txtNewVariable.Text.Trim)
             ' The list is drop-down only, so this is always one of the five designer items.
             AddParam("@function", cboType.Text)
             AddParam("@description", txtDescription.Text.Trim)
             CMD.ExecuteNonQuery()
             CMD.Parameters.Clear()
-            lsvModules.Items.Add(txtNewmodule.Text.Trim, txtNewmodule.Text.Trim, 0)
-            With lsvModules.Items.Item(txtNewmodule.Text.Trim).SubItems
+            lsvVariables.Items.Add(txtNewVariable.Text.Trim, txtNewVariable.Text.Trim, 0)
+            With lsvVariables.Items.Item(txtNewVariable.Text.Trim).SubItems
                 .Add(cboType.Text)
                 .Add(txtDescription.Text.Trim)
             End With
             txtDescription.Clear()
-            txtNewmodule.Clear()
-            txtNewmodule.Focus()
+            txtNewVariable.Clear()
+            txtNewVariable.Focus()
             S(StatusMessage.Ready_sir)
         Catch ex As Exception
             DE(ex)

@@ -10,10 +10,10 @@ Public Class QueryTests
     End Function
 
     Private Shared Sub AddVariable(ByVal v As Variables, ByVal name As String, ByVal kind As String, ByVal description As String)
-        v.txtNewmodule.Text = name
+        v.txtNewVariable.Text = name
         v.cboType.SelectedItem = kind
         v.txtDescription.Text = description
-        Click(v, "butAddmodule")
+        Click(v, "butAddVariable")
     End Sub
 
     <Fact>
@@ -26,9 +26,9 @@ Public Class QueryTests
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJVARS WHERE VARIABLE='$ONE'"))
                    AddVariable(v, "$ONE", "NUMLIST", "Some numbers")
                    Assert.Equal("NUMLIST|Some numbers", Db.Scalar("SELECT VARIABLEFUNCTION||'|'||VARDES FROM FACTUALDATA.PROJVARS WHERE PROJECT='Apollo' AND VARIABLE='$ONE'"))
-                   v.lsvModules.Items("$ONE").Selected = True
+                   v.lsvVariables.Items("$ONE").Selected = True
                    Reply(DialogResult.Yes)
-                   Click(v, "butRemovemdl")
+                   Click(v, "butRemoveVariable")
                    Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM FACTUALDATA.PROJVARS WHERE VARIABLE='$ONE'"))
                    v.Close()
                End Sub)
