@@ -306,8 +306,7 @@ Module ComFun
                 .UseDefaultCredentials = False
                 .Credentials = basicauth
             End With
-            Dim us As String = subj
-            smtpC.SendAsync(m, us)
+            smtpC.SendAsync(m, subj)
             SE("Sending mail....")
             Return True
         Catch ex As Exception

@@ -32,8 +32,6 @@ Friend Class DeletableItems
             ' The command is shared, so its parameters are cleared to keep them out of later
             ' statements that run on it.
             ComFun.CMD.Parameters.Clear()
-            Dim qry As String = ""
-            Dim str As String = ""
             Dim i As Integer
             Dim y As Integer
 
@@ -41,7 +39,6 @@ Friend Class DeletableItems
             For i = 0 To ComFun.RDR.FieldCount - 1
                 Me.ListView1.Columns.Add(ComFun.RDR.GetName(i).ToUpper(), ComFun.RDR.GetName(i).ToUpper(), 100)
             Next
-            Dim RTB As New RichTextBox
             While ComFun.RDR.Read
                 Dim LVI As New ListViewItem(ComFun.RDR.Item(0).ToString())
 

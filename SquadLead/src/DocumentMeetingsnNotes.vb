@@ -340,7 +340,6 @@ Class DocumentMeetingsnNotes
             End If
             Dim FsInput As New System.IO.FileStream(downloadedLocation, IO.FileMode.Create, System.IO.FileAccess.Write, IO.FileShare.None)
             Dim BwInput As New System.IO.BinaryWriter(FsInput)
-            Dim intLength As Integer = CInt(BwInput.BaseStream.Length)
             BwInput.Write(filedata)
             BwInput.Close()
             FsInput.Close()

@@ -137,8 +137,7 @@ Friend Class Documents
             Exit Sub
         End Try
         Try
-            Dim reader As New NpgsqlDataAdapter
-            Dim builder As New NpgsqlCommandBuilder(reader)
+            Dim adapter As New NpgsqlDataAdapter
             Dim dobt = "" 'docbased on which join should be formed
             Dim newvers = "" 'version entered in the text box
             ' The version is checked only after the file has already been read.
@@ -152,18 +151,18 @@ Friend Class Documents
 
             ' The timestamp is the local clock, formatted into the SQL text. The size column gets
             ' the file's length on disk, not the length of the value passed as Byteafield.
-            reader.InsertCommand = New NpgsqlCommand(" INSERT INTO FACTUALDATA.PROJDOCS (project,documenttype,documentname,version,lastuptid,lastupttime,document,size) VALUES(:project, :doctype, :docname, :version , :userid , '" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "' , :Byteafield ," & fileinfo.Length & ") ", CON)
-            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":project", Selected_project))
-            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":doctype", dobt))
+            adapter.InsertCommand = New NpgsqlCommand(" INSERT INTO FACTUALDATA.PROJDOCS (project,documenttype,documentname,version,lastuptid,lastupttime,document,size) VALUES(:project, :doctype, :docname, :version , :userid , '" & Format(Date.Now, "yyyy-MM-dd HH:mm:ss") & "' , :Byteafield ," & fileinfo.Length & ") ", CON)
+            adapter.InsertCommand.Parameters.Add(New NpgsqlParameter(":project", Selected_project))
+            adapter.InsertCommand.Parameters.Add(New NpgsqlParameter(":doctype", dobt))
             ' Only the file name is stored, without its folder: "C:\a\b.pdf" or "/a/b.pdf" gives
             ' "b.pdf".
-            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":docname", Path.GetFileName(Me.ofdDocs.FileName)))
-            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":version", newvers))
-            reader.InsertCommand.Parameters.Add(New NpgsqlParameter(":userid", WHOLOGGEDIN))
+            adapter.InsertCommand.Parameters.Add(New NpgsqlParameter(":docname", Path.GetFileName(Me.ofdDocs.FileName)))
+            adapter.InsertCommand.Parameters.Add(New NpgsqlParameter(":version", newvers))
+            adapter.InsertCommand.Parameters.Add(New NpgsqlParameter(":userid", WHOLOGGEDIN))
             Dim filed As NpgsqlParameter = New NpgsqlParameter(":Byteafield", DbType.Binary)
             filed.Value = CompressFileBytes(FileBytes)
-            reader.InsertCommand.Parameters.Add(filed)
-            reader.InsertCommand.ExecuteNonQuery()
+            adapter.InsertCommand.Parameters.Add(filed)
+            adapter.InsertCommand.ExecuteNonQuery()
             Me.txtDocname.Text = Path.GetFileName(Me.ofdDocs.FileName)
             Me.lblSizeunits.Text = fileinfo.Length
             Me.DocName = txtDocname.Text
@@ -230,7 +229,6 @@ Friend Class Documents
         Try
             Using FileStream As System.IO.FileStream = New System.IO.FileStream(strfl, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None)
                 Dim BinaryWriter As System.IO.BinaryWriter = New System.IO.BinaryWriter(FileStream)
-                Dim FileLength As Integer = BinaryWriter.BaseStream.Length
                 BinaryWriter.Write(FileBytes)
                 BinaryWriter.Close()
             End Using

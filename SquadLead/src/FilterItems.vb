@@ -402,9 +402,8 @@ Friend Class FilterItems
     ''' </summary>
     Private Sub trvItems_NodeMouseClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles trvItems.NodeMouseClick
         If e.Button = MouseButtons.Right Then
-            Dim tv As TreeView = Me.trvItems
-            Dim ht As TreeViewHitTestInfo = tv.HitTest(e.X, e.Y)
-            Me.trvItems.SelectedNode = CType(ht.Node, Windows.Forms.TreeNode)
+            Dim ht As TreeViewHitTestInfo = Me.trvItems.HitTest(e.X, e.Y)
+            Me.trvItems.SelectedNode = ht.Node
         End If
     End Sub
     Private Sub ctxTasks_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctxTasks.Opening
@@ -594,9 +593,8 @@ Friend Class FilterItems
     ''' </summary>
     Private Sub tvwResources_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles tvwResources.MouseClick
         If e.Button = MouseButtons.Right Then
-            Dim tv As TreeView = Me.tvwResources
-            Dim ht As TreeViewHitTestInfo = tv.HitTest(e.X, e.Y)
-            Me.tvwResources.SelectedNode = CType(ht.Node, Windows.Forms.TreeNode)
+            Dim ht As TreeViewHitTestInfo = Me.tvwResources.HitTest(e.X, e.Y)
+            Me.tvwResources.SelectedNode = ht.Node
         End If
     End Sub
     Private Sub tvwResources_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles tvwResources.NodeMouseDoubleClick

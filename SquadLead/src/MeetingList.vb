@@ -28,12 +28,9 @@ Friend Class MeetingList
                                 "-" & CalendarVL1.Month & "-" & System.DateTime.DaysInMonth(CalendarVL1.Year, CalendarVL1.Month) & _
                                 "' ORDER BY DATETIME"
 
-            Dim c As Integer
             ' Quotes in the login name are doubled so they stay inside the SQL string literal.
-            CMD.CommandText = String.Format(SQL, Selected_project, Replace(CStr(WHOLOGGEDIN), "'", "''"))
+            CMD.CommandText = String.Format(SQL, Selected_project, Replace(WHOLOGGEDIN, "'", "''"))
             RDR = CMD.ExecuteReader
-
-            c = 0
 
             While RDR.Read
                 Dim lsvItem As New ListViewItem
@@ -53,7 +50,6 @@ Friend Class MeetingList
                 ' The WHERE clause keeps every row inside the shown month, so the day number picks
                 ' that month's list.
                 CalendarVL1.DayListItems(CDate(RDR(0)).Day).Add(lsvItem)
-                c = c + 1
             End While
 
             RDR.Close()

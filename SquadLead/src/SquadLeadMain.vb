@@ -543,7 +543,7 @@ Friend Class SquadLeadMain
                     UserIs = UserType.Undefined
                 End If
                 SMTP = RDR(1)
-                smtpObj = SMTP.Split(CType(",", Char))
+                smtpObj = SMTP.Split(","c)
                 ' SMTP is stored as "host,sslflag,port". Anything other than exactly three fields
                 ' is cut or padded to three, and the flag and port are then forced to "N" and 25.
                 ' So "host,Y,465" gives SSL on with port 465, while "host,Y" gives SSL off with
@@ -755,15 +755,14 @@ Friend Class SquadLeadMain
             Dockabletoolbar2.Dock = DockStyle.Left
             Splitter1.Dock = DockStyle.Left
             Splitter2.Dock = DockStyle.Right
-            ' 4 is DockStyle.Right and 3 is DockStyle.Left. The stored value is the new dock of
-            ' Dockabletoolbar1.
-            My.Settings.Toolbardock = 4
+            ' The stored value is the new dock of Dockabletoolbar1.
+            My.Settings.Toolbardock = DockStyle.Right
         Else
             Dockabletoolbar1.Dock = DockStyle.Left
             Splitter2.Dock = DockStyle.Left
             Dockabletoolbar2.Dock = DockStyle.Right
             Splitter1.Dock = DockStyle.Right
-            My.Settings.Toolbardock = 3
+            My.Settings.Toolbardock = DockStyle.Left
         End If
     End Sub
 

@@ -251,7 +251,6 @@ Friend Class TaskEntry
             If Not (UserIs = UserType.PrivilegedUser) And Not (UserIs = UserType.ProjectUser) And FH.MailSend Then
                 'MAIL HERE
                 If ENABLEMAIL And SMTP = "" Then
-                    Dim pwForm As New SMTPPassword
                     ' The password dialog is shown again until SMTPPW holds something.
                     Do While SMTPPW = ""
                         SMTPPassword.lblMail.Text = MYEMAIL

@@ -127,7 +127,7 @@ Friend Class UserInfodisplay
             CMD.Parameters.Clear()
             ' The user id is sent as a string parameter rather than being concatenated into the
             ' SQL text.
-            CMD.Parameters.AddWithValue("@uid", CStr(WHOLOGGEDIN) & "")
+            CMD.Parameters.AddWithValue("@uid", WHOLOGGEDIN)
             CMD.Connection = CON
             ' CMD, CON and RDR are shared. Each reader must be closed before the next
             ' ExecuteReader, because an Npgsql connection allows only one open reader at a time.
@@ -143,7 +143,7 @@ Friend Class UserInfodisplay
             STR = "SELECT PROJECTID FROM FACTUALDATA.PROJRES WHERE USERID=@uid AND PROJROLE='LEAD'"
             CMD.CommandText = STR
             CMD.Parameters.Clear()
-            CMD.Parameters.AddWithValue("@uid", CStr(WHOLOGGEDIN) & "")
+            CMD.Parameters.AddWithValue("@uid", WHOLOGGEDIN)
             CMD.Connection = CON
             RDR = CMD.ExecuteReader
             Do While RDR.Read
@@ -155,7 +155,7 @@ Friend Class UserInfodisplay
             STR = "SELECT PROJECTID FROM FACTUALDATA.PROJRES WHERE USERID=@uid AND PROJROLE='PUSR'"
             CMD.CommandText = STR
             CMD.Parameters.Clear()
-            CMD.Parameters.AddWithValue("@uid", CStr(WHOLOGGEDIN) & "")
+            CMD.Parameters.AddWithValue("@uid", WHOLOGGEDIN)
             CMD.Connection = CON
             RDR = CMD.ExecuteReader
             Do While RDR.Read
@@ -167,7 +167,7 @@ Friend Class UserInfodisplay
             STR = "SELECT PROJECTID FROM FACTUALDATA.PROJRES WHERE USERID=@uid AND PROJROLE='USER'"
             CMD.CommandText = STR
             CMD.Parameters.Clear()
-            CMD.Parameters.AddWithValue("@uid", CStr(WHOLOGGEDIN) & "")
+            CMD.Parameters.AddWithValue("@uid", WHOLOGGEDIN)
             CMD.Connection = CON
             RDR = CMD.ExecuteReader
             Do While RDR.Read

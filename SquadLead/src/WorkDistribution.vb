@@ -23,7 +23,7 @@ Friend Class WorkDistribution
         S(StatusMessage.Getting_resources)
 
         CMD.CommandText = "SELECT USERID FROM FACTUALDATA.PROJRES WHERE PROJECTID='{0}'"
-        CMD.CommandText = String.Format(CMD.CommandText, Replace(CStr(Selected_project), "'", "''"))
+        CMD.CommandText = String.Format(CMD.CommandText, Replace(Selected_project, "'", "''"))
 
         RDR = CMD.ExecuteReader
 
@@ -55,7 +55,7 @@ Friend Class WorkDistribution
             Dim strSQL As String
 
             strSQL = "SELECT CASE REPLANNED WHEN TRUE THEN RSDATE ELSE PSDATE END AS STARTDATE,CASE REPLANNED WHEN TRUE THEN REDATE ELSE PEDATE END AS ENDDATE,CASE REPLANNED WHEN TRUE THEN  RDURATION ELSE PDURATION END AS DURATION,ASSIGNEDTO,LTID,SUMMARY,TASKSTATUS,WKEND1,WKEND2,MODULE FROM FACTUALDATA.TASKS WHERE PROJECT='{0}' AND TASKSTATUS<>'INVALID'"
-            CMD.CommandText = String.Format(strSQL, Replace(CStr(Selected_project), "'", "''"))
+            CMD.CommandText = String.Format(strSQL, Replace(Selected_project, "'", "''"))
             RDR = CMD.ExecuteReader
 
             Dim intIDs(0) As Integer
@@ -64,7 +64,7 @@ Friend Class WorkDistribution
                 Dim ResultDt() As Date
 
                 If String.IsNullOrEmpty(RDR(3).ToString.Trim) Then Continue While
-                Result = RDR(3).ToString.Trim.Split(CChar(","))
+                Result = RDR(3).ToString.Trim.Split(","c)
 
                 Dim sdf As Date, edf As Date
                 Dim dbd As String
@@ -75,7 +75,7 @@ Friend Class WorkDistribution
                 dbd = RDR(2).ToString
                 mdn = RDR(9).ToString
 
-                Dim dback() As String = dbd.Split(CChar("-"))
+                Dim dback() As String = dbd.Split("-"c)
                 If dback(0) = "d" Then
                     dback(1) = CDbl(dback(1)) * 8
                 End If
