@@ -26,7 +26,7 @@ Friend Class ConsolidatedReport
         Me.pnlBReq.Visible = False
     End Sub
 #Region " Form Query "
-    Private Sub FORMqUERY()
+    Private Sub FormQuery()
         ' The checkbox Tags splice optional columns in right after SUMMARY. TASKSTATUS must stay
         ' the last selected column, because the status icon is read from the last field.
         q = "SELECT PROJECT,MODULE,LTID,ASSIGNEDTO,CREATEDBY,TASKTYPE,SUMMARY" & Me.chkTDetails.Tag & Me.CHKTComments.Tag & _
@@ -55,7 +55,7 @@ Friend Class ConsolidatedReport
 
     Friend Sub RefreshContents()
         Try
-            FORMqUERY()
+            FormQuery()
 
             Me.DataGridView1.Columns.Clear()
             Me.DataGridView1.Rows.Clear()
@@ -125,7 +125,7 @@ Friend Class ConsolidatedReport
     ''' </summary>
     Friend Sub RefreshRequirements(ByVal parid As String, ByVal tabs As String)
         If parid = "" Then
-            FORMqUERY()
+            FormQuery()
         Else
 
             q = "SELECT A.BRID,B.DESCRIPTION,REQID,SUMMARY,ISCHANGE,DEPENDENTBRS" & chkReqDetails.Tag & chkReqComments.Tag & _

@@ -54,20 +54,20 @@ Friend Class DeletableItems
 
                 ' The status is read from the last column, so taskstatus must stay last in the
                 ' SELECT. Any other value leaves the row without an icon.
-                Dim temp As String = ComFun.RDR.Item(ListView1.Columns.Count - 1).ToString.Trim
-                If temp = "UNASSIGNED" Then
+                Dim status As String = ComFun.RDR.Item(ListView1.Columns.Count - 1).ToString.Trim
+                If status = "UNASSIGNED" Then
                     ' These indices follow the image order in imglItems, from Unassigned through
                     ' Delete.
                     LVI.ImageIndex = 0
-                ElseIf temp = "ASSIGNED" Then
+                ElseIf status = "ASSIGNED" Then
                     LVI.ImageIndex = 1
-                ElseIf temp = "PROGRESS" Then
+                ElseIf status = "PROGRESS" Then
                     LVI.ImageIndex = 2
-                ElseIf temp = "CONCERN" Then
+                ElseIf status = "CONCERN" Then
                     LVI.ImageIndex = 3
-                ElseIf temp = "COMPLETE" Then
+                ElseIf status = "COMPLETE" Then
                     LVI.ImageIndex = 4
-                ElseIf temp = "INVALID" Then
+                ElseIf status = "INVALID" Then
                     LVI.ImageIndex = 5
                 End If
                 Me.ListView1.Items.Add(LVI)

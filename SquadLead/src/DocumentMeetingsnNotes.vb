@@ -41,11 +41,11 @@ Class DocumentMeetingsnNotes
             CMD.Parameters.AddWithValue("@project", Selected_project)
             RDR = CMD.ExecuteReader
             Do While RDR.Read
-                Dim didate As Date = CDate(RDR.Item(0))
-                Dim deNdate As Date = CDate(RDR.Item(1))
+                Dim startTime As Date = CDate(RDR.Item(0))
+                Dim endTime As Date = CDate(RDR.Item(1))
                 ' The duration is given in minutes; Abs makes the argument order irrelevant. A
                 ' meeting from 09:30 to 10:15 gives "09:30" and 45.
-                Lister1.SelectTime(Format(didate, "HH:mm"), Math.Abs(DateDiff(DateInterval.Minute, deNdate, didate)))
+                Lister1.SelectTime(Format(startTime, "HH:mm"), Math.Abs(DateDiff(DateInterval.Minute, endTime, startTime)))
             Loop
             RDR.Close()
             RDR.Dispose()

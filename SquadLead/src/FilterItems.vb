@@ -477,10 +477,10 @@ Friend Class FilterItems
         Try
             Dim sql As String = ""
             S(ComFun.StatusMessage.Modifying_task)
-            Dim bugid As Integer = CInt(Me.trvItems.SelectedNode.Tag)
+            Dim taskId As Integer = CInt(Me.trvItems.SelectedNode.Tag)
             ' PROGRESS is set to '100%' whatever status is chosen. LASTUPTTIME is the client's
             ' local clock, formatted as, say, 2024-03-05 14:07:09.
-            sql = "UPDATE FACTUALDATA.TASKS SET TASKSTATUS=@status,PROGRESS='100%',LASTUPTID=@user,LASTUPTTIME='" + Format(Date.Now, "yyyy-MM-dd HH:mm:ss") + "' WHERE TASKID=" & bugid
+            sql = "UPDATE FACTUALDATA.TASKS SET TASKSTATUS=@status,PROGRESS='100%',LASTUPTID=@user,LASTUPTTIME='" + Format(Date.Now, "yyyy-MM-dd HH:mm:ss") + "' WHERE TASKID=" & taskId
             Using q As New NpgsqlCommand(sql, ComFun.CON)
                 q.Parameters.AddWithValue("@status", CType(sender, ToolStripMenuItem).Text.Substring(1))
                 q.Parameters.AddWithValue("@user", ComFun.WHOLOGGEDIN)
@@ -516,8 +516,8 @@ Friend Class FilterItems
             ' Nothing is deleted unless the user confirms.
             If Not ComFun.ConfirmDelete(ComFun.ItemType.Project_task) Then Return
             S(ComFun.StatusMessage.Deleting_task)
-            Dim bugid As Integer = CInt(Me.trvItems.SelectedNode.Tag)
-            sql = "DELETE FROM FACTUALDATA.TASKS WHERE TASKID=" & bugid
+            Dim taskId As Integer = CInt(Me.trvItems.SelectedNode.Tag)
+            sql = "DELETE FROM FACTUALDATA.TASKS WHERE TASKID=" & taskId
             CMD.CommandText = sql
             CMD.Connection = ComFun.CON
             CMD.ExecuteNonQuery()

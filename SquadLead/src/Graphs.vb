@@ -64,7 +64,7 @@ Class Graphs
             ' CMD is shared, so the parameter is removed so it does not carry into the next query.
             CMD.Parameters.Clear()
             Dim i As Integer = 0
-            Dim strtemp As String = ""
+            Dim currentModule As String = ""
             Dim InitLoop As Boolean = True
 
             ' Example: rows (A,ASSIGNED,3), (A,COMPLETE,2), (B,CONCERN,1) give Modules {A,B},
@@ -72,7 +72,7 @@ Class Graphs
             While (RDR.Read())
                 If InitLoop Then
                     Modules(i) = RDR.Item(0).ToString.Trim
-                    strtemp = Modules(i)
+                    currentModule = Modules(i)
                     Unassigned(i) = 0
                     Assigned(i) = 0
                     Concern(i) = 0
@@ -85,7 +85,7 @@ Class Graphs
                     'if the row value does not match the
                     'current then do an insert redim and increment and then store
                     'else just store the values
-                    If strtemp <> RDR.Item(0).ToString.Trim Then
+                    If currentModule <> RDR.Item(0).ToString.Trim Then
                         i = i + 1
 
                         ' All seven arrays grow together and Preserve keeps earlier counts, so
@@ -93,7 +93,7 @@ Class Graphs
                         ' label.
                         ReDim Preserve Modules(i)
                         Modules(i) = RDR.Item(0).ToString.Trim
-                        strtemp = RDR.Item(0).ToString.Trim
+                        currentModule = RDR.Item(0).ToString.Trim
 
                         ReDim Preserve Unassigned(i)
                         ReDim Preserve Assigned(i)
@@ -114,24 +114,24 @@ Class Graphs
                 ' Status names are compared after trimming and are case sensitive. A status not in
                 ' the list adds no count.
                 For j = 0 To 5
-                    Dim oldstatusname As String = RDR.Item(1).ToString.Trim
-                    If oldstatusname = statuscategories(0) Then
+                    Dim statusName As String = RDR.Item(1).ToString.Trim
+                    If statusName = statuscategories(0) Then
                         ' The count comes back as an Object and is converted to Double implicitly.
                         Unassigned(i) = RDR.Item(2)
                         Exit For
-                    ElseIf oldstatusname = statuscategories(1) Then
+                    ElseIf statusName = statuscategories(1) Then
                         Assigned(i) = RDR.Item(2)
                         Exit For
-                    ElseIf oldstatusname = statuscategories(2) Then
+                    ElseIf statusName = statuscategories(2) Then
                         Progress(i) = RDR.Item(2)
                         Exit For
-                    ElseIf oldstatusname = statuscategories(3) Then
+                    ElseIf statusName = statuscategories(3) Then
                         Concern(i) = RDR.Item(2)
                         Exit For
-                    ElseIf oldstatusname = statuscategories(4) Then
+                    ElseIf statusName = statuscategories(4) Then
                         Complete(i) = RDR.Item(2)
                         Exit For
-                    ElseIf oldstatusname = statuscategories(5) Then
+                    ElseIf statusName = statuscategories(5) Then
                         Invalid(i) = RDR.Item(2)
                         Exit For
                     End If

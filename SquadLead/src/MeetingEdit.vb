@@ -229,10 +229,10 @@ Friend Class MeetingEdit
             End While
 
             If SCH <> "" Then
-                Dim TABS() As String = SCH.Split(","c)
-                For n As Integer = 0 To TABS.GetUpperBound(0)
-                    lstAssignedUsers.Items.Add(TABS(n))
-                    If lstAvailableUsers.Items.Contains(TABS(n)) = True Then lstAvailableUsers.Items.Remove(TABS(n))
+                Dim participants() As String = SCH.Split(","c)
+                For n As Integer = 0 To participants.GetUpperBound(0)
+                    lstAssignedUsers.Items.Add(participants(n))
+                    If lstAvailableUsers.Items.Contains(participants(n)) = True Then lstAvailableUsers.Items.Remove(participants(n))
                 Next
             End If
             RDR.Close()

@@ -17,37 +17,37 @@ Friend Class TimeSlider
     End Sub
     Public Property Time() As String
         Get
-            Dim hkt As Integer
-            Dim [rem] As Integer
-            Dim smh As String
-            Dim sam As String
-            Dim shr As String
-            smh = "00"
-            shr = "00"
+            Dim hours As Integer
+            Dim minutes As Integer
+            Dim minuteText As String
+            Dim amPm As String
+            Dim hourText As String
+            minuteText = "00"
+            hourText = "00"
             ' Each step is a quarter hour, so for example 37 gives hour 9 and 1 * 15 minutes,
             ' which is "09:15 AM".
-            hkt = TrackBar1.Value \ 4
-            [rem] = TrackBar1.Value Mod 4
-            [rem] = [rem] * 15
+            hours = TrackBar1.Value \ 4
+            minutes = TrackBar1.Value Mod 4
+            minutes = minutes * 15
             ' The last position, 96, gives the same text as position 0.
             If TrackBar1.Value = TrackBar1.Maximum Then
-                hkt = 0
-                [rem] = 0
+                hours = 0
+                minutes = 0
             End If
             'convert quarter hours to minutes
-            If CStr([rem]).Length = 1 Then smh = "0" + CStr([rem]) Else smh = CStr([rem])
+            If CStr(minutes).Length = 1 Then minuteText = "0" + CStr(minutes) Else minuteText = CStr(minutes)
             'convert hours from military to conventional
-            If hkt > 12 Then
+            If hours > 12 Then
                 ' For example 54 is hour 13, which shows as "01:30 PM".
-                hkt = hkt - 12
-                sam = " PM"
-            ElseIf hkt = 12 Then
-                sam = " PM"
+                hours = hours - 12
+                amPm = " PM"
+            ElseIf hours = 12 Then
+                amPm = " PM"
             Else
-                sam = " AM"
+                amPm = " AM"
             End If
-            If CStr(hkt).Length = 1 Then shr = "0" + CStr(hkt) Else shr = CStr(hkt)
-            Return shr + ":" + smh + sam
+            If CStr(hours).Length = 1 Then hourText = "0" + CStr(hours) Else hourText = CStr(hours)
+            Return hourText + ":" + minuteText + amPm
         End Get
 
         Set(ByVal value As String)

@@ -60,51 +60,51 @@ Friend Class WorkDistribution
 
             Dim intIDs(0) As Integer
             While RDR.Read
-                Dim Result() As String
-                Dim ResultDt() As Date
+                Dim assignees() As String
+                Dim workDays() As Date
 
                 If String.IsNullOrEmpty(RDR(3).ToString.Trim) Then Continue While
-                Result = RDR(3).ToString.Trim.Split(","c)
+                assignees = RDR(3).ToString.Trim.Split(","c)
 
-                Dim sdf As Date, edf As Date
-                Dim dbd As String
-                Dim mdn As String
+                Dim startDate As Date, endDate As Date
+                Dim duration As String
+                Dim moduleName As String
 
-                sdf = CDate(RDR(0).ToString)
-                edf = CDate(RDR(1).ToString)
-                dbd = RDR(2).ToString
-                mdn = RDR(9).ToString
+                startDate = CDate(RDR(0).ToString)
+                endDate = CDate(RDR(1).ToString)
+                duration = RDR(2).ToString
+                moduleName = RDR(9).ToString
 
-                Dim dback() As String = dbd.Split("-"c)
-                If dback(0) = "d" Then
-                    dback(1) = CDbl(dback(1)) * 8
+                Dim durationParts() As String = duration.Split("-"c)
+                If durationParts(0) = "d" Then
+                    durationParts(1) = CDbl(durationParts(1)) * 8
                 End If
 
-                Dim diff As Integer = CType(DateDiff(DateInterval.Day, sdf, edf) + 1, Integer)
-                ReDim ResultDt(0)
+                Dim diff As Integer = CType(DateDiff(DateInterval.Day, startDate, endDate) + 1, Integer)
+                ReDim workDays(0)
 
                 Dim cnt As Integer = 0
 
                 Dim wkendCnt As Integer = 0
 
-                Dim WkendBool As Boolean = False
+                Dim hasWorkDay As Boolean = False
                 For ii As Integer = 0 To diff - 1
-                    If (DateAdd(DateInterval.Day, ii, sdf).DayOfWeek = DayOfWeek.Saturday) AndAlso (Not RDR(7)) Then
+                    If (DateAdd(DateInterval.Day, ii, startDate).DayOfWeek = DayOfWeek.Saturday) AndAlso (Not RDR(7)) Then
                         wkendCnt += 1
-                    ElseIf (DateAdd(DateInterval.Day, ii, sdf).DayOfWeek = DayOfWeek.Sunday) AndAlso (Not RDR(8)) Then
+                    ElseIf (DateAdd(DateInterval.Day, ii, startDate).DayOfWeek = DayOfWeek.Sunday) AndAlso (Not RDR(8)) Then
                         wkendCnt += 1
                     Else
-                        ReDim Preserve ResultDt(cnt)
-                        WkendBool = True
-                        ResultDt(cnt) = DateAdd(DateInterval.Day, ii, sdf)
+                        ReDim Preserve workDays(cnt)
+                        hasWorkDay = True
+                        workDays(cnt) = DateAdd(DateInterval.Day, ii, startDate)
                         cnt += 1
                     End If
                 Next
 
-                If WkendBool Or diff = wkendCnt Then
+                If hasWorkDay Or diff = wkendCnt Then
 
-                    For i As Integer = 0 To ResultDt.Length - 1
-                        For j As Integer = 0 To Result.Length - 1
+                    For i As Integer = 0 To workDays.Length - 1
+                        For j As Integer = 0 To assignees.Length - 1
 
                             If diff = wkendCnt Then
                                 ReDim Preserve intIDs(intIDs.Length)
@@ -113,7 +113,7 @@ Friend Class WorkDistribution
                             End If
 
 
-                            AC.AddPercentForResource(Result(j), ResultDt(i), CInt(CDbl(dback(1)) * 100 / (8 * (diff - wkendCnt))), RDR(5).ToString, CInt(RDR(4).ToString), RDR(6).ToString, CSng(CDbl(dback(1)) / (diff - wkendCnt)), mdn)
+                            AC.AddPercentForResource(assignees(j), workDays(i), CInt(CDbl(durationParts(1)) * 100 / (8 * (diff - wkendCnt))), RDR(5).ToString, CInt(RDR(4).ToString), RDR(6).ToString, CSng(CDbl(durationParts(1)) / (diff - wkendCnt)), moduleName)
                         Next
                     Next
 
