@@ -1,15 +1,15 @@
 Friend Class DeletableItems
-    Friend IsB As ComFun.ControlType
+    Friend Kind As ComFun.ControlType
 
     Dim q As String
     Dim selectedProject As String
-    Friend Sub New(ByVal isBugs As ComFun.ControlType)
+    Friend Sub New(ByVal kind As ComFun.ControlType)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        IsB = isBugs
+        Me.Kind = kind
         Me.Text = "Delete selected tasks in " + ComFun.Selected_project
         ' The project is captured once here, so this window keeps listing the same project even if
         ' the selection changes later.

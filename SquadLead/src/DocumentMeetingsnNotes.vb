@@ -113,11 +113,11 @@ Class DocumentMeetingsnNotes
 
     Private Sub tvwDocuments_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvwDocuments.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim tvw As TreeViewHitTestInfo = tvwDocuments.HitTest(e.X, e.Y)
+            Dim ht As TreeViewHitTestInfo = tvwDocuments.HitTest(e.X, e.Y)
             ' A right-click selects the node under the cursor, so the context menu acts on it.
             ' Clicking empty space sets the selection to Nothing, and Opening then disables the
             ' items.
-            Me.tvwDocuments.SelectedNode = tvw.Node
+            Me.tvwDocuments.SelectedNode = ht.Node
         End If
     End Sub
 
@@ -370,8 +370,8 @@ Class DocumentMeetingsnNotes
 
     Private Sub tvwQuicknotes_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvwQuicknotes.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim tvw As TreeViewHitTestInfo = tvwQuicknotes.HitTest(e.X, e.Y)
-            Me.tvwQuicknotes.SelectedNode = tvw.Node
+            Dim ht As TreeViewHitTestInfo = tvwQuicknotes.HitTest(e.X, e.Y)
+            Me.tvwQuicknotes.SelectedNode = ht.Node
         End If
     End Sub
 

@@ -22,9 +22,9 @@ Friend Class FilterItems
         End Set
     End Property
     Friend BugIndicator As Char
-    Friend Sub New(ByVal isBug As ComFun.ControlType)
+    Friend Sub New(ByVal kind As ComFun.ControlType)
         InitializeComponent()
-        Type = isBug
+        Type = kind
         ' tbpRes is kept in ResWTabpage and taken out of the tab control. SetUserLevel adds it
         ' back only for ProjectAdmin and ProjectLead, so the resource view depends on role.
         Me.ResWTabpage = Me.tabMain.TabPages.Item(1)
